@@ -1,0 +1,50 @@
+Partial Class FormPD_Viewer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents MenuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents PB As System.Windows.Forms.PictureBox
+    Friend WithEvents CC_Settings As System.Windows.Forms.ContainerControl
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents GroupBoxActivities As System.Windows.Forms.GroupBox
+    Friend WithEvents TimerFlash As System.Windows.Forms.Timer
+    Friend WithEvents PBActs As System.Windows.Forms.PictureBox
+    Friend WithEvents SplitC As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitCBars As System.Windows.Forms.SplitContainer
+    Friend WithEvents PBBarsLeft As System.Windows.Forms.PictureBox
+    Friend WithEvents PBBarsRight As System.Windows.Forms.PictureBox
+    Friend WithEvents CheckFlashProgressing As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBoxShowActivities As System.Windows.Forms.GroupBox
+    Friend WithEvents ColorProgressing As System.Windows.Forms.Label
+    Friend WithEvents ColorPending As System.Windows.Forms.Label
+    Friend WithEvents CheckShowProgressing As System.Windows.Forms.CheckBox
+    Friend WithEvents ColorCompleted As System.Windows.Forms.Label
+    Friend WithEvents CheckShowDelayed As System.Windows.Forms.CheckBox
+    Friend WithEvents ColorDelayed As System.Windows.Forms.Label
+    Friend WithEvents CheckShowPending As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckShowCompleted As System.Windows.Forms.CheckBox
+    Friend WithEvents CC_Side As System.Windows.Forms.ContainerControl
+    Friend WithEvents CheckBoxBackground As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxBoundary As System.Windows.Forms.CheckBox
+    Friend WithEvents ContextMenuGraphics As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ZoomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FindActivityToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBoxView As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonTarget As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonPlanning As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonDD As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonActual As System.Windows.Forms.RadioButton
+    Friend WithEvents ZoomWindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearSelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutOBVOBEXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseOBVOBEXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBoxShow As System.Windows.Forms.GroupBox
+    Friend WithEvents TimerMouse As System.Windows.Forms.Timer
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,221 @@
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Imaging
+
+Partial Public Class FormPD_Viewer
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Draws every BACKGROUND line, arc and text record in the site colour, then shows the bitmap.
+    ''' It relies on findXScale having already set the scale and offsets.
+    ''' </summary>
+    Private Sub ReadBackground()
+        Dim rsLines As New ADODB.Recordset()
+        Dim rsArcs As New ADODB.Recordset()
+        Dim rsText As New ADODB.Recordset()
+        Dim endAngle As Double
+        Dim startAngle As Double
+        Dim radius As Double
+
+        Dim blackPen As New Pen(Me.siteColor, 1)
+        Dim blackBrush As New SolidBrush(Me.siteColor)
+
+        Dim theString As String
+        Dim fontSize As Single
+        Dim texto_rotation As Single
+
+        '***** LINE
+        rsLines = rstLines.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+        ' Kept in the field because the arc and text passes below reuse the same filter.
+        Me.thisFilter = "activity_id='BACKGROUND'"
+        rsLines.Filter = Me.thisFilter
+
+        While Not rsLines.EOF
+
+            x1 = Me.originXoffset + Me.XScale * (rsLines.Fields("x1").Value - limitXmin)
+            x2 = Me.originXoffset + Me.XScale * (rsLines.Fields("x2").Value - limitXmin)
+            ' Screen y grows downward, so y is flipped. With y 0..50, scale 4 and offset 50, y=50
+            ' maps to 50 and y=0 maps to 250.
+            y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y1").Value - limitYmin)) + Me.originYoffset
+            y2 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y2").Value - limitYmin)) + Me.originYoffset
+
+            Me.thisG.DrawLine(blackPen, x1, y1, x2, y2)
+            ' Both surfaces get every stroke so they stay identical.
+            Me.thisG0.DrawLine(blackPen, x1, y1, x2, y2)
+            rsLines.MoveNext()
+
+        End While
+
+        '***** ARC
+        rsArcs = rstArcs.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+        rsArcs.Filter = Me.thisFilter
+
+        While Not rsArcs.EOF
+
+            x1 = Me.originXoffset + Me.XScale * (rsArcs.Fields("c_x").Value - limitXmin)
+            y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsArcs.Fields("c_y").Value - limitYmin)) + Me.originYoffset
+            radius = (rsArcs.Fields("radius").Value * Me.XScale)
+
+            ' Keeps very small arcs at least one pixel across.
+            If radius < 1 Then radius = 1
+
+            'to convert radia into grades
+            startAngle = (((6.283185 - rsArcs.Fields("s_angle").Value) * 180) / 3.14)
+            endAngle = (((6.283185 - rsArcs.Fields("e_angle").Value) * 180) / 3.14)
+
+            ' DrawArc is given endAngle as its start and this value as its sweep. The +360 keeps
+            ' the sweep positive across the zero crossing, and equal angles draw a full circle.
+            ' For s_angle 0 and e_angle π/2 the sweep is about 90.
+            If startAngle > endAngle Then
+                startAngle = startAngle - endAngle
+            Else
+                startAngle = startAngle + 360 - endAngle
+            End If
+
+            Me.thisG.DrawArc(blackPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+            Me.thisG0.DrawArc(blackPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+
+            rsArcs.MoveNext()
+
+        End While
+
+        '***** TEXT
+        rsText = rstText.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+        rsText.Filter = Me.thisFilter
+
+        While Not rsText.EOF
+
+            x1 = Me.originXoffset + Me.XScale * (rsText.Fields("x").Value - limitXmin)
+            texto_rotation = CSng(rsText.Fields("rotation").Value())
+            fontSize = CSng(rsText.Fields("ht").Value())
+            ' Adding the text height moves the drawn top edge one height above y, because
+            ' DrawString positions from the top-left.
+            y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsText.Fields("y").Value - limitYmin + fontSize)) + Me.originYoffset
+            theString = CStr(rsText.Fields("content").Value())
+
+            ' The height is scaled like the geometry and rounded to whole pixels.
+            Me.the_Font = New Font("Times New Roman", CInt(fontSize * Me.XScale), FontStyle.Regular, GraphicsUnit.Pixel)
+
+            Me.thisG.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
+            Me.thisG0.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
+
+            rsText.MoveNext()
+
+        End While
+
+        ' Assigned only after all three passes have drawn.
+        Me.PB.Image = thisBitmap
+
+    End Sub
+
+    ''' <summary>
+    ''' Draws the ZONES records the same way as ReadBackground, in the zones colour, onto the same
+    ''' surfaces.
+    ''' </summary>
+    Private Sub ShowBoundary()
+
+        Dim rsLines As New ADODB.Recordset()
+        Dim rsArcs As New ADODB.Recordset()
+        Dim rsText As New ADODB.Recordset()
+        Dim radius, startAngle, endAngle As Double
+
+        Dim blackPen As New Pen(Me.zonesColor, 1)
+        Dim blackBrush As New SolidBrush(Me.zonesColor)
+
+        Dim theString As String
+        Dim fontSize As Single
+        Dim texto_rotation As Single
+
+        '***** LINE
+        rsLines = rstLines.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+        Me.thisFilter = "activity_id='ZONES'"
+        rsLines.Filter = Me.thisFilter
+
+        While Not rsLines.EOF
+
+            x1 = Me.originXoffset + Me.XScale * (rsLines.Fields("x1").Value - limitXmin)
+            x2 = Me.originXoffset + Me.XScale * (rsLines.Fields("x2").Value - limitXmin)
+            y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y1").Value - limitYmin)) + Me.originYoffset
+            y2 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y2").Value - limitYmin)) + Me.originYoffset
+
+            Me.thisG.DrawLine(blackPen, x1, y1, x2, y2)
+            Me.thisG0.DrawLine(blackPen, x1, y1, x2, y2)
+            rsLines.MoveNext()
+
+        End While
+
+        '***** ARC
+        rsArcs = rstArcs.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+        rsArcs.Filter = Me.thisFilter
+
+        While Not rsArcs.EOF
+
+            x1 = Me.originXoffset + Me.XScale * (rsArcs.Fields("c_x").Value - limitXmin)
+            y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsArcs.Fields("c_y").Value - limitYmin)) + Me.originYoffset
+
+            radius = (rsArcs.Fields("radius").Value * Me.XScale)
+            If radius < 1 Then radius = 1
+
+            'to convert radia into grades
+            startAngle = (((6.283185 - rsArcs.Fields("s_angle").Value) * 180) / 3.14)
+            endAngle = (((6.283185 - rsArcs.Fields("e_angle").Value) * 180) / 3.14)
+
+            If startAngle > endAngle Then
+                startAngle = startAngle - endAngle
+            Else
+                startAngle = startAngle + 360 - endAngle
+            End If
+
+            Me.thisG.DrawArc(blackPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+            Me.thisG0.DrawArc(blackPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+
+            rsArcs.MoveNext()
+
+        End While
+
+        '***** TEXT
+        rsText = rstText.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+        rsText.Filter = Me.thisFilter
+
+        While Not rsText.EOF
+
+            x1 = Me.originXoffset + Me.XScale * (rsText.Fields("x").Value - limitXmin)
+            texto_rotation = rsText.Fields("rotation").Value()
+            fontSize = rsText.Fields("ht").Value()
+            y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsText.Fields("y").Value - limitYmin + fontSize)) + Me.originYoffset
+            theString = rsText.Fields("content").Value()
+
+            Me.the_Font = New Font("Times New Roman", CInt(fontSize * Me.XScale), FontStyle.Regular, GraphicsUnit.Pixel)
+
+            Me.thisG.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
+            Me.thisG0.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
+
+            rsText.MoveNext()
+
+        End While
+
+        Me.PB.Image = thisBitmap
+
+    End Sub
+
+    ''' <summary>
+    ''' Picks one scale for both axes, the smaller of width/xrange and height/yrange, so the plan
+    ''' fits without distortion. For a 400x300 box with x 0..100 and y 0..50, it keeps 4 rather than
+    ''' 6.
+    ''' </summary>
+    Private Sub findXScale()
+
+        'to calculate the Xscale to adjust de limits in the Y axis
+
+        Me.XScale = Me.PB.Width / (limitXmax - limitXmin)
+
+        If Me.XScale > (Me.PB.Height / (limitYmax - limitYmin)) Then 'the limit appear in YScale 
+            Me.XScale = Me.PB.Height / (limitYmax - limitYmin)
+        End If
+
+        ' Centres the plan on the axis with slack. In the example that gives an x offset of 0 and
+        ' a y offset of (300-200)/2 = 50.
+        Me.originXoffset = (Me.PB.Width - Me.XScale * (limitXmax - limitXmin)) / 2
+        Me.originYoffset = (Me.PB.Height - Me.XScale * (limitYmax - limitYmin)) / 2
+    End Sub
+
+End Class

@@ -1,0 +1,4 @@
+Public NotInheritable Class SplashWait
+
+
+End Class
