@@ -3,11 +3,6 @@ Imports System.Math
 Partial Public Class FormPD_Viewer
     Inherits System.Windows.Forms.Form
 
-    Dim completedColor As Color
-    Dim pendingColor As Color
-    Dim delayedColor As Color
-    Dim backgroundColor, siteColor, zonesColor As Color
-
     Private Sub highlightCurrentActivity()
 
         Dim hID As String = ActIDSelected(clickActivityIndex)
@@ -282,13 +277,13 @@ Partial Public Class FormPD_Viewer
     End Sub
 
     ''' <summary>
-    ''' Maximum is the project length in days and Value the days from the data date to the finish.
+    ''' Maximum is the project length in days and Value the days from the project start to the data date.
     ''' </summary>
     Private Sub loadTrackBar()
         dur = ProjectFinishDate - ProjectStartDate
         ProjectDuration = dur.TotalDays
         TrackBarDate.Maximum = ProjectDuration
-        dur = ProjectFinishDate - ProjectDataDate
+        dur = ProjectDataDate - ProjectStartDate
         ' Must lie within the slider's Minimum and Maximum, so a data date outside the project
         ' span makes this assignment throw. Day counts are rounded to whole days.
         TrackBarDate.Value = dur.TotalDays

@@ -218,4 +218,166 @@ Partial Public Class FormPD_Viewer
         Me.originYoffset = (Me.PB.Height - Me.XScale * (limitYmax - limitYmin)) / 2
     End Sub
 
+    ''' <summary>
+    ''' Draws every activity in the colour of its status at currentDate for viewType, with the same
+    ''' transform as ReadBackground, and lists each drawn activity in the activity panel. Activities
+    ''' whose status is unticked are left out; while flashing, progressing ones go on thisG only.
+    ''' </summary>
+    Private Sub drawLines()
+        Dim rsActs, rsLines, rsArcs, rsText As ADODB.Recordset
+        Dim thisID, selectedID, theString As String
+        Dim targetStart, targetFinish, plannedStart, plannedFinish, thisStart, thisFinish As Date
+        Dim pct, plannedPct, fontSize As Single
+        Dim thisColor As Color
+        Dim isShown As Boolean
+        Dim radius, startAngle, endAngle As Double
+
+        ' The selected row is read before this pass writes ActIDDisplayed again.
+        selectedID = ""
+        If clickActivityIndex > 0 Then selectedID = ActIDDisplayed(clickActivityIndex)
+        lastActivityCount = 0
+
+        rsActs = rstActivities.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+        While Not rsActs.EOF
+            thisID = rsActs.Fields("activity_id").Value
+            pct = rsActs.Fields("pct").Value
+            targetStart = activityDate(rsActs, "e_s")
+            targetFinish = activityDate(rsActs, "e_f")
+            plannedStart = activityDate(rsActs, "p_s")
+            plannedFinish = activityDate(rsActs, "p_f")
+            actualStart = activityDate(rsActs, "a_s")
+            actualFinish = activityDate(rsActs, "a_f")
+
+            Select Case viewType
+                Case "TARGET"
+                    thisStart = targetStart
+                    thisFinish = targetFinish
+                    plannedStart = targetStart
+                    plannedFinish = targetFinish
+                Case "PLANNED"
+                    thisStart = plannedStart
+                    thisFinish = plannedFinish
+                Case Else
+                    thisStart = actualStart
+                    thisFinish = actualFinish
+            End Select
+
+            ' Present status goes by the percentage, the other views by their dates at currentDate.
+            If viewType = "DD" Then
+                If pct = 100 Then
+                    thisColor = completedColor
+                    isShown = CheckShowCompleted.Checked
+                ElseIf pct = 0 And targetStart < ProjectDataDate Then
+                    thisColor = delayedColor
+                    isShown = CheckShowDelayed.Checked
+                ElseIf pct = 0 Then
+                    thisColor = pendingColor
+                    isShown = CheckShowPending.Checked
+                Else
+                    thisColor = progressingColor
+                    isShown = CheckShowProgressing.Checked
+                End If
+            ElseIf thisFinish <= currentDate Then
+                thisColor = completedColor
+                isShown = CheckShowCompleted.Checked
+            ElseIf thisStart <= currentDate Then
+                thisColor = progressingColor
+                isShown = CheckShowProgressing.Checked
+            ElseIf targetStart < currentDate Then
+                thisColor = delayedColor
+                isShown = CheckShowDelayed.Checked
+            Else
+                thisColor = pendingColor
+                isShown = CheckShowPending.Checked
+            End If
+
+            If isShown Then
+                Dim isFlashing As Boolean = isToFlashProgressing And thisColor = progressingColor
+                Dim thisPen As New Pen(thisColor, currentPenWidth)
+                Dim thisBrush As New SolidBrush(thisColor)
+                ' The selected activity is drawn with a wider pen so it stands out.
+                If selectedID <> "" And thisID = selectedID Then thisPen.Width = currentPenWidth + 3
+                Me.thisFilter = "activity_id='" & Replace(thisID, "'", "''") & "'"
+
+                '***** LINE
+                rsLines = rstLines.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+                rsLines.Filter = Me.thisFilter
+                While Not rsLines.EOF
+                    x1 = Me.originXoffset + Me.XScale * (rsLines.Fields("x1").Value - limitXmin)
+                    x2 = Me.originXoffset + Me.XScale * (rsLines.Fields("x2").Value - limitXmin)
+                    y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y1").Value - limitYmin)) + Me.originYoffset
+                    y2 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y2").Value - limitYmin)) + Me.originYoffset
+                    Me.thisG.DrawLine(thisPen, x1, y1, x2, y2)
+                    If Not isFlashing Then Me.thisG0.DrawLine(thisPen, x1, y1, x2, y2)
+                    rsLines.MoveNext()
+                End While
+
+                '***** ARC
+                rsArcs = rstArcs.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+                rsArcs.Filter = Me.thisFilter
+                While Not rsArcs.EOF
+                    x1 = Me.originXoffset + Me.XScale * (rsArcs.Fields("c_x").Value - limitXmin)
+                    y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsArcs.Fields("c_y").Value - limitYmin)) + Me.originYoffset
+                    radius = (rsArcs.Fields("radius").Value * Me.XScale)
+                    If radius < 1 Then radius = 1
+
+                    'to convert radia into grades
+                    startAngle = (((6.283185 - rsArcs.Fields("s_angle").Value) * 180) / 3.14)
+                    endAngle = (((6.283185 - rsArcs.Fields("e_angle").Value) * 180) / 3.14)
+                    If startAngle > endAngle Then
+                        startAngle = startAngle - endAngle
+                    Else
+                        startAngle = startAngle + 360 - endAngle
+                    End If
+
+                    Me.thisG.DrawArc(thisPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+                    If Not isFlashing Then Me.thisG0.DrawArc(thisPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+                    rsArcs.MoveNext()
+                End While
+
+                '***** TEXT
+                rsText = rstText.Clone(ADODB.LockTypeEnum.adLockUnspecified)
+                rsText.Filter = Me.thisFilter
+                While Not rsText.EOF
+                    x1 = Me.originXoffset + Me.XScale * (rsText.Fields("x").Value - limitXmin)
+                    fontSize = CSng(rsText.Fields("ht").Value())
+                    y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsText.Fields("y").Value - limitYmin + fontSize)) + Me.originYoffset
+                    theString = CStr(rsText.Fields("content").Value())
+                    Me.the_Font = New Font("Times New Roman", CInt(fontSize * Me.XScale), FontStyle.Regular, GraphicsUnit.Pixel)
+                    Me.thisG.DrawString(theString, Me.the_Font, thisBrush, x1, y1, string_format)
+                    If Not isFlashing Then Me.thisG0.DrawString(theString, Me.the_Font, thisBrush, x1, y1, string_format)
+                    rsText.MoveNext()
+                End While
+
+                ' Planned progress at the view date, straight-line over the planned dates.
+                If currentDate >= plannedFinish Then
+                    plannedPct = 100
+                ElseIf currentDate <= plannedStart Then
+                    plannedPct = 0
+                Else
+                    plannedPct = (currentDate - plannedStart).TotalDays / (plannedFinish - plannedStart).TotalDays * 100
+                End If
+                drawthisActivity(thisID, CStr(rsActs.Fields("activity_description").Value), pct, plannedPct, plannedStart, plannedFinish)
+            End If
+
+            rsActs.MoveNext()
+        End While
+        numOfActivitiesToShow = lastActivityCount
+
+        ' The activity panel: the list on the left, the bars either side of the SplitCBars splitter.
+        PBActs.Height = (numOfActivitiesToShow + 1) * ActHeight + 1
+        PBBarsRight.Height = PBActs.Height
+        PBActs.Image = activityBitmap
+        PBBarsLeft.Image = CropImage(activityBitmap, New Size(SplitCBars.Panel1.Width, PBActs.Height), New Point(1000, 0))
+        PBBarsRight.Image = CropImage(activityBitmap, New Size(1020 - SplitCBars.Panel1.Width, PBActs.Height), New Point(1000 + SplitCBars.Panel1.Width, 0))
+    End Sub
+
+    ''' <summary>
+    ''' An activity's date; a date it does not have yet (Null) lies beyond every view date.
+    ''' </summary>
+    Private Function activityDate(ByVal rs As ADODB.Recordset, ByVal name As String) As Date
+        If IsDBNull(rs.Fields(name).Value) Then Return Date.MaxValue
+        Return rs.Fields(name).Value
+    End Function
+
 End Class

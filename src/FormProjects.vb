@@ -520,7 +520,7 @@ Public Class FormProjects
         Dim request As FtpWebRequest = WebRequest.Create(configdata(1, 0) & projectID & ".DWG")
         request.Proxy = Nothing
 
-        request.Credentials = New NetworkCredential(configdata(2, 0), configdata(3, 0))
+        request.Credentials = New NetworkCredential(CStr(configdata(2, 0)), CStr(configdata(3, 0)))
 
         request.Method = WebRequestMethods.Ftp.UploadFile
         Dim dwgfiledata As Byte() = File.ReadAllBytes(autocadFile)
