@@ -1,0 +1,105 @@
+' What the tests share: a fresh server stand-in for each test, reached through the proxy setting
+' as the program reaches it, and an answerer for the modal dialogs that the program opens.
+Imports System.IO
+Imports System.Net
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public MustInherit Class JobTest
+    Implements IDisposable
+
+    Public Const Port As Integer = 18181
+    Protected ReadOnly Server As OBVOBEXServer.Server
+    Protected ReadOnly Dialogs As New Dialogs
+    Friend Shared ReadOnly Forms As OBVOBEX.My.MyProject.MyForms = OBVOBEX.My.MyProject.Forms
+
+    Protected Sub New()
+        Server = New OBVOBEXServer.Server(Port, Path.Combine(Path.GetTempPath(), "obvobex-tests"))
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", Port)
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dialogs.Dispose()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
+        Server.Stop()
+    End Sub
+
+    ''' <summary>Runs a private handler or method of the program's form, as its control's event would.</summary>
+    Protected Shared Function Run(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
+        Dim method As MethodInfo = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Try
+            Return method.Invoke(target, If(args.Length = 0 And method.GetParameters().Length = 2, {target, EventArgs.Empty}, args))
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    Protected Shared Function Field(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
+    End Function
+
+    ''' <summary>Logs the seed's user in through FormLogin.</summary>
+    Protected Sub LogIn(Optional ByVal email As String = "planner@example.com", Optional ByVal password As String = "planner")
+        Forms.FormLogin.Show()
+        Forms.FormLogin.TextBoxEmail.Text = email
+        Forms.FormLogin.TextBoxPassword.Text = password
+        Run(Forms.FormLogin, "ButtonLogin_Click")
+    End Sub
+
+    Protected Function Scalar(ByVal sql As String, ParamArray values As String()) As Object
+        Dim parameters As New Dictionary(Of String, String)
+        For i As Integer = 0 To values.Length - 1
+            parameters("p" & i) = values(i)
+        Next
+        Dim rows As List(Of Object()) = Server.Rows(sql, parameters)
+        Return If(rows.Count = 0, Nothing, rows(0)(0))
+    End Function
+
+    Protected Sub Sql(ByVal sql As String, ParamArray values As String())
+        Dim parameters As New Dictionary(Of String, String)
+        For i As Integer = 0 To values.Length - 1
+            parameters("p" & i) = values(i)
+        Next
+        Server.Execute(sql, parameters)
+    End Sub
+End Class
+
+''' <summary>
+''' Answers each modal dialog as it opens, from a timer that ticks inside the dialog's own message
+''' loop: a message box is answered Yes (or as Answer says) and its text kept in Seen; another form
+''' is passed to OnForm, then closed.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+
+    Public ReadOnly Seen As New List(Of String)
+    Public Answer As DialogResult = DialogResult.Yes
+    Public OnForm As Action(Of Form)
+    Private ReadOnly handled As New HashSet(Of Form)
+    Private WithEvents timer As New Timer With {.Interval = 100, .Enabled = True}
+
+    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Modal And Not handled.Contains(f) Then
+                handled.Add(f)
+                If f.GetType().Name = "MessageBoxForm" Then
+                    Dim texts = f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))
+                    Seen.Add(f.Text & ": " & String.Join(" ", texts))
+                    f.DialogResult = Answer
+                Else
+                    Seen.Add(f.Name)
+                    If OnForm IsNot Nothing Then OnForm(f)
+                    If f.Visible Then f.DialogResult = DialogResult.Cancel
+                End If
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,22 @@
+Public Class LoginTests
+    Inherits JobTest
+
+    <Fact>
+    Public Sub RightEmailAndPasswordOpenTheProjects()
+        Sql("insert into OBVOBEX_projects (project_name, user_id) values ('Tower', 1)")
+        LogIn()
+
+        Assert.True(Forms.FormProjects.Visible)
+        Assert.Equal({"Tower"}, Forms.FormProjects.ListBoxProjects.Items.Cast(Of String)())
+        Assert.Equal(1L, Scalar("select login_count_obvobex from dorlelio_users where user_id = 1"))
+        Assert.Contains("FormWebLink", Dialogs.Seen)
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefused()
+        LogIn(password:="wrong")
+
+        Assert.False(Forms.FormProjects.Visible)
+        Assert.Contains(Dialogs.Seen, Function(s) s.Contains("User Name and Password are not valid"))
+    End Sub
+End Class
