@@ -15,9 +15,9 @@ Public MustInherit Class JobTest
     Friend Shared ReadOnly Forms As OBVOBEX.My.MyProject.MyForms = OBVOBEX.My.MyProject.Forms
 
     Protected Sub New()
+        Directory.SetCurrentDirectory(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "obvobex-work-" & Guid.NewGuid().ToString("N"))).FullName)
         Server = New OBVOBEXServer.Server(Port, Path.Combine(Path.GetTempPath(), "obvobex-tests"))
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", Port)
-        Directory.SetCurrentDirectory(Path.GetTempPath())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

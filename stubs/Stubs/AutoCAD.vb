@@ -106,6 +106,9 @@ Namespace AutoCAD
                 entity.Write(dxf)
             Next
             Pair(dxf, 0, "ENDSEC") : Pair(dxf, 0, "EOF")
+            ' A Windows path's folders are folders here too.
+            name = name.Replace("\", "/")
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(name)))
             File.WriteAllText(name, dxf.ToString())
         End Sub
 
