@@ -25,6 +25,7 @@ Public MustInherit Class JobTest
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
+        Application.DoEvents()
         Server.Stop()
     End Sub
 

@@ -32,6 +32,7 @@ Public Class ProgramProcess
             If found <> "" Then Return found.Split(ControlChars.Lf)(0)
             Threading.Thread.Sleep(300)
         Loop While Now < deadline And Not program.HasExited
+        Process.Start("import", "-window root /tmp/timeout.png").WaitForExit()
         Throw New TimeoutException("no window " & name)
     End Function
 
@@ -40,6 +41,17 @@ Public Class ProgramProcess
         Threading.Thread.Sleep(700)
         Xdotool("mousemove --window " & found & " " & x & " " & y & " click 1")
         Threading.Thread.Sleep(500)
+    End Sub
+
+    ''' <summary>Clicks the message box's OK until it has gone.</summary>
+    Public Sub Answer()
+        Dim box As String = Window("OK")
+        For attempt As Integer = 1 To 5
+            Threading.Thread.Sleep(700)
+            Xdotool("mousemove --window " & box & " 5 5 click 1")
+            Threading.Thread.Sleep(700)
+            If program.HasExited OrElse Not Xdotool("search --onlyvisible --pid " & program.Id & " --name ""^OK$""").Contains(box) Then Exit Sub
+        Next
     End Sub
 
     Public Sub Type(ByVal text As String)
@@ -53,7 +65,7 @@ Public Class ProgramProcess
     ''' <summary>Types the user's e-mail and password into FormLogin and clicks Login.</summary>
     Public Sub LogIn(ByVal email As String, ByVal password As String)
         Xdotool("windowactivate --sync " & Window("OBVOBEX (Login)"))
-        Threading.Thread.Sleep(500)
+        Threading.Thread.Sleep(1500)
         Type(email)
         Key("Tab")
         Type(password)

@@ -6,7 +6,7 @@ Public Class ProjectTests
     <Fact>
     Public Sub StartWithNoServerSaysSoAndEnds()
         Using program As New ProgramProcess(Port + 1)
-            program.Click("OK")
+            program.Answer()
             Assert.True(program.Ended())
         End Using
     End Sub
@@ -17,7 +17,7 @@ Public Class ProjectTests
         Using program As New ProgramProcess(Port)
             program.LogIn("planner@example.com", "planner")
             program.Window("New Version Released")
-            program.Click("OK")
+            program.Answer()
             Assert.True(program.Ended())
         End Using
     End Sub
@@ -31,7 +31,7 @@ Public Class ProjectTests
             program.Type("Bridge")
             program.Click("Create")
             program.Window("New Project")
-            program.Click("OK")
+            program.Answer()
             Assert.True(program.Ended())
         End Using
         Assert.Equal(1L, Scalar("select user_id from OBVOBEX_projects where project_name = 'Bridge'"))
