@@ -368,8 +368,8 @@ Partial Public Class FormPD_Viewer
         PBActs.Height = (numOfActivitiesToShow + 1) * ActHeight + 1
         PBBarsRight.Height = PBActs.Height
         PBActs.Image = activityBitmap
-        PBBarsLeft.Image = CropImage(activityBitmap, New Size(SplitCBars.Panel1.Width, PBActs.Height), New Point(1000, 0))
-        PBBarsRight.Image = CropImage(activityBitmap, New Size(1020 - SplitCBars.Panel1.Width, PBActs.Height), New Point(1000 + SplitCBars.Panel1.Width, 0))
+        PBBarsLeft.Image = CropImage(activityBitmap, New Size(SplitCBars.SplitterDistance, PBActs.Height), New Point(1000, 0))
+        PBBarsRight.Image = CropImage(activityBitmap, New Size(1020 - SplitCBars.SplitterDistance, PBActs.Height), New Point(1000 + SplitCBars.SplitterDistance, 0))
     End Sub
 
     ''' <summary>

@@ -712,7 +712,7 @@ Partial Public Class FormPD_Viewer
         If SaveFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             '
             saveFileName = SaveFileDialog.FileName
-            outputImage.Save(saveFileName)
+            outputImage.Save(saveFileName, System.Drawing.Imaging.ImageFormat.Jpeg)
             MsgBox("Saved to " & saveFileName, MsgBoxStyle.Information, "Image File Created")
             Exit Sub
         End If

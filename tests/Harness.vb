@@ -35,7 +35,8 @@ Public MustInherit Class JobTest
         Try
             Return method.Invoke(target, If(args.Length = 0 And method.GetParameters().Length = 2, {target, EventArgs.Empty}, args))
         Catch ex As TargetInvocationException
-            Throw ex.InnerException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Throw
         End Try
     End Function
 
@@ -81,11 +82,23 @@ Public Class Dialogs
     Public Answer As DialogResult = DialogResult.Yes
     Public OnForm As Action(Of Form)
     Private ReadOnly handled As New HashSet(Of Form)
-    Private WithEvents timer As New Timer With {.Interval = 100, .Enabled = True}
+    Private ReadOnly timers As New List(Of Timer)
 
-    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+    Public Sub New()
+        Watch()
+    End Sub
+
+    ' A timer does not tick while its own Tick runs, so a dialog that OnForm opens gets a new one.
+    Private Function Watch() As Timer
+        Watch = New Timer With {.Interval = 100}
+        AddHandler Watch.Tick, AddressOf timer_Tick
+        timers.Add(Watch)
+        Watch.Start()
+    End Function
+
+    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal And Not handled.Contains(f) Then
+            If (f.Modal Or f.GetType().Name = "MessageBoxForm") And Not handled.Contains(f) Then
                 handled.Add(f)
                 If f.GetType().Name = "MessageBoxForm" Then
                     Dim texts = f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))
@@ -93,14 +106,34 @@ Public Class Dialogs
                     f.DialogResult = Answer
                 Else
                     Seen.Add(f.Name)
+                    Dim nested As Timer = Watch()
                     If OnForm IsNot Nothing Then OnForm(f)
-                    If f.Visible Then f.DialogResult = DialogResult.Cancel
+                    If f.Visible And f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                    nested.Dispose()
                 End If
             End If
         Next
     End Sub
 
+    ''' <summary>Picks value in Mono's colour or file dialog form f and runs its OK button's handler.</summary>
+    Public Shared Sub Choose(ByVal f As Form, ByVal value As Object)
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim owner As Object = f.GetType().GetField("owner", flags).GetValue(f)
+        Dim kind As Type = If(TypeOf owner Is ColorDialog, GetType(ColorDialog), GetType(FileDialog))
+        If TypeOf owner Is ColorDialog Then
+            CType(kind.GetField("selectedColorPanel", flags).GetValue(owner), Panel).BackColor = value
+            kind.GetMethod("OnClickOkButton", flags).Invoke(owner, {Nothing, EventArgs.Empty})
+        Else
+            CType(kind.GetField("fileNameComboBox", flags).GetValue(owner), ComboBox).Text = value
+            kind.GetMethod("OnClickOpenSaveButton", flags).Invoke(owner, {Nothing, EventArgs.Empty})
+        End If
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
-        timer.Dispose()
+        timers.ForEach(Sub(t) t.Dispose())
+        ' disposed here, not left to a finalizer, where Mono's forms fail
+        For Each f As Form In handled
+            f.Dispose()
+        Next
     End Sub
 End Class
