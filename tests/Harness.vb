@@ -10,13 +10,14 @@ Public MustInherit Class JobTest
     Implements IDisposable
 
     Public Const Port As Integer = 18181
+    Public Const P6Port As Integer = 11533
     Protected ReadOnly Server As OBVOBEXServer.Server
     Protected ReadOnly Dialogs As New Dialogs
     Friend Shared ReadOnly Forms As OBVOBEX.My.MyProject.MyForms = OBVOBEX.My.MyProject.Forms
 
     Protected Sub New()
         Directory.SetCurrentDirectory(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "obvobex-work-" & Guid.NewGuid().ToString("N"))).FullName)
-        Server = New OBVOBEXServer.Server(Port, Path.Combine(Path.GetTempPath(), "obvobex-tests"))
+        Server = New OBVOBEXServer.Server(Port, Path.Combine(Path.GetTempPath(), "obvobex-tests"), P6Port)
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", Port)
     End Sub
 
@@ -50,6 +51,38 @@ Public MustInherit Class JobTest
         Forms.FormLogin.TextBoxEmail.Text = email
         Forms.FormLogin.TextBoxPassword.Text = password
         Run(Forms.FormLogin, "ButtonLogin_Click")
+    End Sub
+
+    ''' <summary>Runs check on the dialog of type T that open shows, then hides the dialog (closing some ends the program).</summary>
+    Protected Sub During(Of T As Form)(ByVal open As Action, ByVal check As Action(Of T))
+        Dim failure As Exception = Nothing
+        Dim shown As Boolean = False
+        Dialogs.OnForm = Sub(f)
+                             If TypeOf f IsNot T Then Return
+                             shown = True
+                             Try
+                                 check(f)
+                             Catch ex As Exception
+                                 failure = ex
+                             End Try
+                             f.Hide()
+                         End Sub
+        open()
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        Assert.True(shown)
+    End Sub
+
+    ' A project with its drawing on the server and three activities: A100 done, A200 under way,
+    ' A300 not started; it is chosen in FormProjects.
+    Protected Sub AttachedProject()
+        Sql("update dorlelio_users set login_count_obvobex = 10")
+        Sql("insert into OBVOBEX_projects (project_id, project_name, user_id, autocad_status, primavera_status, project_data_date, project_start_date, project_finish_date) values (7, 'Tower', 1, 1, 1, '2009-03-15', '2009-01-01', '2009-12-31')")
+        Sql("insert into OBVOBEX_layers values (7, 'A100', 100, 'Foundations', '2009-01-05', '2009-02-01', '2009-01-05', '2009-02-01', '2009-01-06', '2009-02-03')")
+        Sql("insert into OBVOBEX_layers (project_id, activity_id, pct, activity_description, e_s, e_f, p_s, p_f, a_s) values (7, 'A200', 40, 'Frame', '2009-02-01', '2009-05-01', '2009-02-01', '2009-05-01', '2009-02-10')")
+        Sql("insert into OBVOBEX_layers (project_id, activity_id, pct, activity_description, e_s, e_f, p_s, p_f) values (7, 'A300', 0, 'Roof', '2009-03-01', '2009-04-01', '2009-03-01', '2009-04-01')")
+        File.WriteAllText(Path.Combine(Server.DrawingFolder, "7.DWG"), Dxf())
+        LogIn()
+        Forms.FormProjects.ListBoxProjects.SelectedIndex = 0
     End Sub
 
     Protected Function Scalar(ByVal sql As String, ParamArray values As String()) As Object

@@ -21,21 +21,11 @@ Public Class ViewerTests
         Sql("insert into OBVOBEX_text values (7, 'A400', 60, 24, 'Fit-out zone', 2, 0)")
         LogIn()
         Forms.FormProjects.ListBoxProjects.SelectedIndex = 0
-        Dim failure As Exception = Nothing
-        Dialogs.OnForm = Sub(f)
-                             If TypeOf f IsNot OBVOBEX.FormPD_Viewer Then Return
-                             viewer = f
-                             Try
-                                 check()
-                             Catch ex As Exception
-                                 failure = ex
-                             End Try
-                             ' hidden, not closed: closing the viewer ends the program
-                             f.Hide()
-                         End Sub
-        Run(Forms.FormProjects, "ButtonPDViewer_Click")
-        If failure IsNot Nothing Then Throw failure
-        Assert.NotNull(viewer)
+        During(Of OBVOBEX.FormPD_Viewer)(Sub() Run(Forms.FormProjects, "ButtonPDViewer_Click"),
+                                         Sub(f)
+                                             viewer = f
+                                             check()
+                                         End Sub)
     End Sub
 
     ''' <summary>The colour drawn nearest to the drawing's point x, y, within two pixels.</summary>
@@ -180,6 +170,16 @@ Public Class ViewerTests
                      Run(viewer, "ToolStripButton2_Click")
                      Assert.True(viewer.CC_Settings.Visible)
                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProjectInfoShowsTheOpenProject()
+        Dim shown As String() = Nothing
+        InViewer(Sub()
+                     Dialogs.OnForm = Sub(f) shown = CType(f, OBVOBEX.FormProjectInfo).ListBoxProjectInfo.Items.Cast(Of String)().ToArray()
+                     Run(viewer, "ProjectInfoToolStripMenuItem_Click")
+                 End Sub)
+        Assert.Equal({"Project Name : Tower", "Project ID : 7", "Data Date : 15/3/2009", "Start Date : 1/1/2009", "Finish Date : 31/12/2009"}, shown)
     End Sub
 
     <Fact>

@@ -1,0 +1,55 @@
+Imports System.IO
+
+Public Class PrimaveraTests
+    Inherits JobTest
+
+    Private Sub InBaseline(ByVal check As Action(Of OBVOBEX.FormPrimaveraBaseline))
+        AttachedProject()
+        During(Of OBVOBEX.FormPrimaveraBaseline)(Sub() Run(Forms.FormProjects, "ButtonPrimaveraProject_Click"), check)
+    End Sub
+
+    <Fact>
+    Public Sub P3ConnectsWithTheStandardLogin()
+        InBaseline(Sub(form)
+                       form.RadioButtonP3.Checked = True
+                       Dialogs.Answer = DialogResult.OK
+                       Run(form, "ButtonTestP3Connection_Click")
+                       Assert.True(form.GroupBoxP3Project.Enabled)
+                       Assert.False(form.GroupBoxConnectP3.Enabled)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub P6BaselineLoadsTheActivitiesOfTheDrawingsLayers()
+        Server.P6.Execute("insert into task values (9, 1, 'ZONES2', 'Not in the drawing', 0, '2009-01-01', '2009-01-02', '2009-01-01', '2009-01-02', null, null)")
+        InBaseline(Sub(form)
+                       form.RadioButtonP6.Checked = True
+                       Dialogs.OnForm = Sub(f)
+                                            Dim connection As OBVOBEX.FormP6Connection = f
+                                            connection.TextBoxServerName.Text = "127.0.0.1," & P6Port
+                                            connection.TextBoxDBName.Text = "PMDB"
+                                            connection.TextBoxUsername.Text = "privuser"
+                                            connection.TextBoxPassword.Text = "privuser"
+                                            Run(connection, "ButtonOK_Click")
+                                        End Sub
+                       Run(form, "ButtonConnectP6_Click")
+                       Assert.Equal({"TOWER"}, form.ComboBoxP6Baseline.Items.Cast(Of String)())
+                       form.ComboBoxP6Baseline.SelectedIndex = 0
+                       Assert.True(form.ButtonLoadP6baselineProject.Enabled)
+                       Run(form, "ButtonLoadP6baselineProject_Click")
+                   End Sub)
+
+        ' the connection was kept where the next connect reads it
+        Dim doc As New Xml.XmlDocument
+        doc.Load(Directory.GetFiles(Directory.GetCurrentDirectory(), "*settings.xml", SearchOption.AllDirectories).Single())
+        Assert.Equal("127.0.0.1," & P6Port, doc.DocumentElement.GetAttribute("servername"))
+        Assert.Equal("PMDB", doc.DocumentElement.GetAttribute("dbname"))
+
+        Dim rows As List(Of Object()) = Server.Rows("select activity_id, pct, activity_description, e_s, e_f, p_s, p_f, a_s, a_f from OBVOBEX_layers order by activity_id")
+        Assert.Equal({"A100", "A200", "A300"}, rows.Select(Function(r) r(0)))
+        Assert.Equal({"A100", 100.0, "Foundations", "2009-01-05 00:00:00", "2009-02-01 00:00:00", "2009-01-05 00:00:00", "2009-02-01 00:00:00", "2009-01-06 00:00:00", "2009-02-03 00:00:00"}, rows(0))
+        Assert.Equal({"A200", 40.0, "Frame", "2009-02-01 00:00:00", "2009-05-01 00:00:00", "2009-02-05 00:00:00", "2009-05-10 00:00:00", "2009-02-10 00:00:00", DBNull.Value}, rows(1))
+        Assert.Equal(DBNull.Value, rows(2)(7))
+        Assert.Equal({1L, "2009-03-15 00:00:00"}, Server.Rows("select primavera_status, project_data_date from OBVOBEX_projects")(0))
+    End Sub
+End Class
