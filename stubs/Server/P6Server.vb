@@ -3,10 +3,8 @@
 ' login, SQL batches, and the sp_executesql RPC of a command with parameters) on loopback, and
 ' answers from a SQLite database made fresh from p6.sql, passing the command's parameters on.
 Imports System.IO
-Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
-Imports System.Threading
 Imports Microsoft.Data.Sqlite
 
 Public Class P6Server
@@ -20,11 +18,7 @@ Public Class P6Server
             connection.Open()
             command.ExecuteNonQuery()
         End Using
-        listener = New TcpListener(IPAddress.Loopback, port)
-        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
-        listener.Start()
-        Dim accepting As New Thread(AddressOf Accept) With {.IsBackground = True}
-        accepting.Start()
+        listener = Server.Listen(port, AddressOf Serve)
     End Sub
 
     Public Sub [Stop]()
@@ -37,18 +31,6 @@ Public Class P6Server
             connection.Open()
             command.ExecuteNonQuery()
         End Using
-    End Sub
-
-    Private Sub Accept()
-        Try
-            While True
-                Dim client As TcpClient = listener.AcceptTcpClient()
-                Dim serving As New Thread(Sub() Serve(client)) With {.IsBackground = True}
-                serving.Start()
-            End While
-        Catch ex As SocketException
-            ' stopped
-        End Try
     End Sub
 
     Private Sub Serve(ByVal client As TcpClient)
