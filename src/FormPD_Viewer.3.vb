@@ -225,7 +225,7 @@ Partial Public Class FormPD_Viewer
     ''' </summary>
     Private Sub drawLines()
         Dim rsActs, rsLines, rsArcs, rsText As ADODB.Recordset
-        Dim thisID, selectedID, theString As String
+        Dim thisID, selectedID, theString, status As String
         Dim targetStart, targetFinish, plannedStart, plannedFinish, thisStart, thisFinish As Date
         Dim pct, plannedPct, fontSize As Single
         Dim thisColor As Color
@@ -265,34 +265,41 @@ Partial Public Class FormPD_Viewer
             ' Present status goes by the percentage, the other views by their dates at currentDate.
             If viewType = "DD" Then
                 If pct = 100 Then
-                    thisColor = completedColor
-                    isShown = CheckShowCompleted.Checked
-                ElseIf pct = 0 And targetStart < ProjectDataDate Then
-                    thisColor = delayedColor
-                    isShown = CheckShowDelayed.Checked
-                ElseIf pct = 0 Then
-                    thisColor = pendingColor
-                    isShown = CheckShowPending.Checked
+                    status = "Completed"
+                ElseIf pct > 0 Then
+                    status = "Progressing"
+                ElseIf targetStart < ProjectDataDate Then
+                    status = "Delayed"
                 Else
-                    thisColor = progressingColor
-                    isShown = CheckShowProgressing.Checked
+                    status = "Pending"
                 End If
             ElseIf thisFinish <= currentDate Then
-                thisColor = completedColor
-                isShown = CheckShowCompleted.Checked
+                status = "Completed"
             ElseIf thisStart <= currentDate Then
-                thisColor = progressingColor
-                isShown = CheckShowProgressing.Checked
+                status = "Progressing"
             ElseIf targetStart < currentDate Then
-                thisColor = delayedColor
-                isShown = CheckShowDelayed.Checked
+                status = "Delayed"
             Else
-                thisColor = pendingColor
-                isShown = CheckShowPending.Checked
+                status = "Pending"
             End If
 
+            Select Case status
+                Case "Completed"
+                    thisColor = completedColor
+                    isShown = CheckShowCompleted.Checked
+                Case "Progressing"
+                    thisColor = progressingColor
+                    isShown = CheckShowProgressing.Checked
+                Case "Delayed"
+                    thisColor = delayedColor
+                    isShown = CheckShowDelayed.Checked
+                Case Else
+                    thisColor = pendingColor
+                    isShown = CheckShowPending.Checked
+            End Select
+
             If isShown Then
-                Dim isFlashing As Boolean = isToFlashProgressing And thisColor = progressingColor
+                Dim isFlashing As Boolean = isToFlashProgressing And status = "Progressing"
                 Dim thisPen As New Pen(thisColor, currentPenWidth)
                 Dim thisBrush As New SolidBrush(thisColor)
                 ' The selected activity is drawn with a wider pen so it stands out.
