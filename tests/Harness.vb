@@ -85,21 +85,13 @@ Public MustInherit Class JobTest
         Forms.FormProjects.ListBoxProjects.SelectedIndex = 0
     End Sub
 
-    Protected Function Scalar(ByVal sql As String, ParamArray values As String()) As Object
-        Dim parameters As New Dictionary(Of String, String)
-        For i As Integer = 0 To values.Length - 1
-            parameters("p" & i) = values(i)
-        Next
-        Dim rows As List(Of Object()) = Server.Rows(sql, parameters)
+    Protected Function Scalar(ByVal sql As String) As Object
+        Dim rows As List(Of Object()) = Server.Rows(sql)
         Return If(rows.Count = 0, Nothing, rows(0)(0))
     End Function
 
-    Protected Sub Sql(ByVal sql As String, ParamArray values As String())
-        Dim parameters As New Dictionary(Of String, String)
-        For i As Integer = 0 To values.Length - 1
-            parameters("p" & i) = values(i)
-        Next
-        Server.Execute(sql, parameters)
+    Protected Sub Sql(ByVal sql As String)
+        Server.Execute(sql, Nothing)
     End Sub
 End Class
 

@@ -33,11 +33,9 @@ Namespace MSXML2
             End Try
         End Function
 
-        Public Function load(ByVal source As Object) As Boolean
-            If TypeOf source Is Stream Then
-                Return loadXML(New StreamReader(CType(source, Stream)).ReadToEnd())
-            End If
-            Return loadXML(File.ReadAllText(CStr(source)))
+        ''' <summary>Loads the document from a stream such as XMLHTTP's responseStream.</summary>
+        Public Function load(ByVal source As Stream) As Boolean
+            Return loadXML(New StreamReader(source).ReadToEnd())
         End Function
     End Class
 
