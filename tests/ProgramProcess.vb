@@ -32,7 +32,6 @@ Public Class ProgramProcess
             If found <> "" Then Return found.Split(ControlChars.Lf)(0)
             Threading.Thread.Sleep(300)
         Loop While Now < deadline And Not program.HasExited
-        Process.Start("import", "-window root /tmp/timeout.png").WaitForExit()
         Throw New TimeoutException("no window " & name)
     End Function
 
