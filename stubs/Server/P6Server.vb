@@ -1,7 +1,8 @@
 ' Stand-in for the SQL Server that holds a Primavera P6 database, which can't be had. It speaks as
 ' much of SQL Server's TDS protocol as Mono's SqlClient uses here (pre-login with no encryption,
 ' login, SQL batches, and the sp_executesql RPC of a command with parameters) on loopback, and
-' answers from a SQLite database made fresh from p6.sql, passing the command's parameters on.
+' answers from a SQLite database made from p6.sql where there is none yet, passing the command's
+' parameters on.
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Text
@@ -13,11 +14,9 @@ Public Class P6Server
     Private Const PacketSize As Integer = 4096
 
     Public Sub New(ByVal port As Integer, ByVal folder As String)
-        connectionString = "Pooling=False;Data Source=" & Path.Combine(folder, "p6.db")
-        Using connection As New SqliteConnection(connectionString), command As New SqliteCommand(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "p6.sql")), connection)
-            connection.Open()
-            command.ExecuteNonQuery()
-        End Using
+        Dim database As String = Path.Combine(folder, "p6.db")
+        connectionString = "Pooling=False;Data Source=" & database
+        If Not File.Exists(database) Then Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "p6.sql")))
         listener = Server.Listen(port, AddressOf Serve)
     End Sub
 
@@ -25,7 +24,7 @@ Public Class P6Server
         listener.Stop()
     End Sub
 
-    ''' <summary>Runs SQL on the P6 database; for the tests.</summary>
+    ''' <summary>Runs SQL on the P6 database; for p6.sql and the tests.</summary>
     Public Sub Execute(ByVal sql As String)
         Using connection As New SqliteConnection(connectionString), command As New SqliteCommand(sql, connection)
             connection.Open()
