@@ -14,8 +14,8 @@ Public NotInheritable Class AboutDORLELIO
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Hides instead of closing, so this form instance is not disposed and can be shown again.
-        Visible = False
+        ' Ends the dialog without disposing this form instance, so it can be shown again.
+        DialogResult = DialogResult.OK
     End Sub
 
     Private Sub LinkLabelRegisterNow_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelRegisterNow.LinkClicked

@@ -374,6 +374,11 @@ Partial Public Class FormPD_Viewer
         ' The activity panel: the list on the left, the bars either side of the SplitCBars splitter.
         PBActs.Height = (numOfActivitiesToShow + 1) * ActHeight + 1
         PBBarsRight.Height = PBActs.Height
+        ' Their containers grow and shrink with the rows (borders and margins as designed), so every
+        ' row can be seen; CC_Settings scrolls where there are many.
+        SplitCBars.Height = PBBarsRight.Height + 2
+        SplitC.Height = SplitCBars.Bottom + 5
+        GroupBoxActivities.Height = SplitC.Bottom + 8
         PBActs.Image = activityBitmap
         PBBarsLeft.Image = CropImage(activityBitmap, New Size(SplitCBars.SplitterDistance, PBActs.Height), New Point(1000, 0))
         PBBarsRight.Image = CropImage(activityBitmap, New Size(1020 - SplitCBars.SplitterDistance, PBActs.Height), New Point(1000 + SplitCBars.SplitterDistance, 0))

@@ -227,7 +227,7 @@ open:
     End Sub
 
     Private Sub ButtonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClose.Click
-        Me.Visible = False
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub ComboBoxP6Baseline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxP6Baseline.Click
@@ -419,7 +419,7 @@ open:
 
             SplashWait.Visible = False
             MsgBox("Restart the program, select this project and click on step 3 button.")
-            Me.Visible = False
+            Me.DialogResult = DialogResult.OK
 
         End If
 

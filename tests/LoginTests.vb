@@ -23,4 +23,15 @@ Public Class LoginTests
         Assert.False(Forms.FormProjects.Visible)
         Assert.Contains(Dialogs.Seen, Function(s) s.Contains("User Name and Password are not valid"))
     End Sub
+
+    <Fact>
+    Public Sub SuperUserSeesEveryUsersProjects()
+        Sql("insert into dorlelio_users (user_full_name, user_email, password) values ('Super User', 'SuperUser', '<SUPERUSER_PASSWORD>')")
+        Sql("insert into dorlelio_users (user_full_name, user_email, password) values ('Client', 'client@example.com', 'client')")
+        Sql("insert into OBVOBEX_projects (project_name, user_id) values ('Tower', 1)")
+        Sql("insert into OBVOBEX_projects (project_name, user_id) values ('Mall', 3)")
+        LogIn("SuperUser", "<SUPERUSER_PASSWORD>")
+
+        Assert.Equal({"Tower", "Mall"}, Forms.FormProjects.ListBoxProjects.Items.Cast(Of String)())
+    End Sub
 End Class

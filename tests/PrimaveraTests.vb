@@ -19,25 +19,28 @@ Public Class PrimaveraTests
                    End Sub)
     End Sub
 
+    ''' <summary>Connects through the P6 connection dialog to the P6 database stand-in and loads its project.</summary>
+    Private Sub LoadP6(ByVal form As OBVOBEX.FormPrimaveraBaseline)
+        form.RadioButtonP6.Checked = True
+        Dialogs.OnForm = Sub(f)
+                             Dim connection As OBVOBEX.FormP6Connection = f
+                             connection.TextBoxServerName.Text = "127.0.0.1," & P6Port
+                             connection.TextBoxDBName.Text = "PMDB"
+                             connection.TextBoxUsername.Text = "privuser"
+                             connection.TextBoxPassword.Text = "privuser"
+                             Run(connection, "ButtonOK_Click")
+                         End Sub
+        Run(form, "ButtonConnectP6_Click")
+        Assert.Equal({"TOWER"}, form.ComboBoxP6Baseline.Items.Cast(Of String)())
+        form.ComboBoxP6Baseline.SelectedIndex = 0
+        Assert.True(form.ButtonLoadP6baselineProject.Enabled)
+        Run(form, "ButtonLoadP6baselineProject_Click")
+    End Sub
+
     <Fact>
     Public Sub P6BaselineLoadsTheActivitiesOfTheDrawingsLayers()
         Server.P6.Execute("insert into task values (9, 1, 'ZONES2', 'Not in the drawing', 0, '2009-01-01', '2009-01-02', '2009-01-01', '2009-01-02', null, null)")
-        InBaseline(Sub(form)
-                       form.RadioButtonP6.Checked = True
-                       Dialogs.OnForm = Sub(f)
-                                            Dim connection As OBVOBEX.FormP6Connection = f
-                                            connection.TextBoxServerName.Text = "127.0.0.1," & P6Port
-                                            connection.TextBoxDBName.Text = "PMDB"
-                                            connection.TextBoxUsername.Text = "privuser"
-                                            connection.TextBoxPassword.Text = "privuser"
-                                            Run(connection, "ButtonOK_Click")
-                                        End Sub
-                       Run(form, "ButtonConnectP6_Click")
-                       Assert.Equal({"TOWER"}, form.ComboBoxP6Baseline.Items.Cast(Of String)())
-                       form.ComboBoxP6Baseline.SelectedIndex = 0
-                       Assert.True(form.ButtonLoadP6baselineProject.Enabled)
-                       Run(form, "ButtonLoadP6baselineProject_Click")
-                   End Sub)
+        InBaseline(AddressOf LoadP6)
 
         ' the connection was kept where the next connect reads it
         Dim doc As New Xml.XmlDocument
@@ -51,5 +54,34 @@ Public Class PrimaveraTests
         Assert.Equal({"A200", 40.0, "Frame", "2009-02-01 00:00:00", "2009-05-01 00:00:00", "2009-02-05 00:00:00", "2009-05-10 00:00:00", "2009-02-10 00:00:00", DBNull.Value}, rows(1))
         Assert.Equal(DBNull.Value, rows(2)(7))
         Assert.Equal({1L, "2009-03-15 00:00:00"}, Server.Rows("select primavera_status, project_data_date from OBVOBEX_projects")(0))
+    End Sub
+
+    <Fact>
+    Public Sub AProjectLoadedFromP6OpensInTheViewerAtItsDataDate()
+        ' a project that had no P3 load: P6 sends no start or finish
+        InBaseline(Sub(form)
+                       Sql("update OBVOBEX_projects set project_start_date = null, project_finish_date = null, process_status = 1")
+                       LoadP6(form)
+                   End Sub)
+        LogIn()
+        Forms.FormProjects.ListBoxProjects.SelectedIndex = 0
+        During(Of OBVOBEX.FormPD_Viewer)(Sub() Run(Forms.FormProjects, "ButtonPDViewer_Click"),
+                                         Sub(viewer)
+                                             ' its activities run from 5 January (A100) to 10 May 2009 (A200)
+                                             Assert.Equal(125, viewer.TrackBarDate.Maximum)
+                                             Assert.Equal(69, viewer.TrackBarDate.Value)
+                                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheAboutBoxAndThePrimaveraWindowLeaveTheWindowBeneathEnabled()
+        AttachedProject()
+        Dialogs.OnForm = Sub(f) Run(f, "ButtonClose_Click")
+        Run(Forms.FormProjects, "ButtonPrimaveraProject_Click")
+        Assert.True(Forms.FormProjects.Enabled)
+
+        Dialogs.OnForm = Sub(f) Run(f, "Button1_Click")
+        Run(Forms.FormLogin, "ButtonAbout_Click")
+        Assert.True(Forms.FormLogin.Enabled)
     End Sub
 End Class

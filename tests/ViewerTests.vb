@@ -60,6 +60,11 @@ Public Class ViewerTests
                      Assert.Equal({"A100", "A200", "A300", "A400"}, Listed())
                      Assert.Same(Field(viewer, "activityBitmap"), viewer.PBActs.Image)
                      Assert.NotNull(viewer.PBBarsRight.Image)
+                     ' every listed row, and its bars, can be seen
+                     For Each lastRow As Point In {viewer.PBActs.PointToScreen(New Point(0, viewer.PBActs.Height - 1)), viewer.PBBarsRight.PointToScreen(New Point(2, viewer.PBBarsRight.Height - 1))}
+                         Assert.True(viewer.SplitC.RectangleToScreen(viewer.SplitC.ClientRectangle).Contains(lastRow))
+                         Assert.True(viewer.GroupBoxActivities.RectangleToScreen(viewer.GroupBoxActivities.ClientRectangle).Contains(lastRow))
+                     Next
                      Assert.Equal("DD : " & New Date(2009, 3, 15).ToLongDateString(), viewer.ToolStripLabelViewDate.Text)
                  End Sub)
     End Sub
@@ -191,5 +196,38 @@ Public Class ViewerTests
                  End Sub)
         Assert.Equal({&HFF, &HD8}, File.ReadAllBytes(saved).Take(2).Select(Function(b) CInt(b)))
         Assert.Contains(Dialogs.Seen, Function(s) s.Contains("Saved to " & saved))
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreviewShowsTheSavedViewOnThePage()
+        Dim page As Bitmap = Nothing
+        InViewer(Sub()
+                     Dialogs.OnForm = Sub(f)
+                                          ' the preview makes its page when it first paints
+                                          Dim preview As PrintPreviewControl = CType(f, PrintPreviewDialog).PrintPreviewControl
+                                          Dim deadline As Date = Now.AddSeconds(10)
+                                          While Field(preview, "page_infos") Is Nothing And Now < deadline
+                                              Application.DoEvents()
+                                          End While
+                                          page = New Bitmap(CType(Field(preview, "page_infos"), Printing.PreviewPageInfo()).Single().Image)
+                                      End Sub
+                     Run(viewer, "PrintToolStripMenuItem_Click")
+                 End Sub)
+        ' the saved view, as PrintPage scaled it, stands on the white page inside its one-inch
+        ' margins: it differs from the page there far less than from a blank page (the page's
+        ' resampling may shift a pixel sideways)
+        Dim view As Bitmap = Field(viewer, "outputImage")
+        Assert.InRange(view.Width, 500, 827 - 200)
+        Dim difference As Func(Of Color, Color, Integer) = Function(a, b) Math.Abs(CInt(a.R) - b.R) + Math.Abs(CInt(a.G) - b.G) + Math.Abs(CInt(a.B) - b.B)
+        Dim fromPage, fromBlank As Long
+        For x As Integer = 1 To view.Width - 2
+            For y As Integer = 0 To view.Height - 1
+                Dim c As Color = view.GetPixel(x, y)
+                fromPage += {-1, 0, 1}.Min(Function(dx) difference(c, page.GetPixel(100 + x + dx, 100 + y)))
+                fromBlank += difference(c, Color.Black)
+            Next
+        Next
+        Assert.InRange(fromPage, 0, fromBlank \ 10)
+        Assert.Equal(Color.White.ToArgb(), page.GetPixel(50, 50).ToArgb())
     End Sub
 End Class
