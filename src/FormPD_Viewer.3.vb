@@ -237,6 +237,18 @@ Partial Public Class FormPD_Viewer
         If clickActivityIndex > 0 Then selectedID = ActIDDisplayed(clickActivityIndex)
         lastActivityCount = 0
 
+        ' The list takes x = 0 to 1000 of activityBitmap and the bars the 1020 pixels after it. The
+        ' controls are made that wide before the first row puts the SplitCBars splitter at the data
+        ' date (a SplitContainer keeps its splitter within its width); CC_Settings scrolls where the
+        ' window is narrower. SplitC keeps its panels' proportion as it widens: its splitter is put back.
+        PBActs.Width = 1000
+        PBBarsRight.Width = 1020
+        SplitCBars.Width = 1020 + SplitCBars.SplitterWidth + 2
+        Dim listWidth As Integer = SplitC.SplitterDistance
+        SplitC.Width = listWidth + SplitC.SplitterWidth + SplitCBars.Right + 5
+        SplitC.SplitterDistance = listWidth
+        GroupBoxActivities.Width = SplitC.Right + 8
+
         rsActs = rstActivities.Clone(ADODB.LockTypeEnum.adLockUnspecified)
         While Not rsActs.EOF
             thisID = rsActs.Fields("activity_id").Value

@@ -70,6 +70,11 @@ Public Class PrimaveraTests
                                              ' its activities run from 5 January (A100) to 10 May 2009 (A200)
                                              Assert.Equal(125, viewer.TrackBarDate.Maximum)
                                              Assert.Equal(69, viewer.TrackBarDate.Value)
+                                             ' the bars' splitter stands at the data date, and all of the bars can be seen
+                                             Assert.Equal(1010 + CInt(69 * Field(viewer, "barScale")) - 1000 + 2, viewer.SplitCBars.SplitterDistance)
+                                             Dim bars As Rectangle = viewer.SplitC.Panel2.RectangleToScreen(viewer.SplitCBars.Bounds)
+                                             Assert.True(viewer.SplitC.Panel2.RectangleToScreen(viewer.SplitC.Panel2.ClientRectangle).Contains(bars))
+                                             Assert.True(viewer.GroupBoxActivities.RectangleToScreen(viewer.GroupBoxActivities.ClientRectangle).Contains(bars))
                                          End Sub)
     End Sub
 

@@ -99,6 +99,18 @@ Public Class ViewerTests
     End Sub
 
     <Fact>
+    Public Sub TheBarsSplitterMovesTheDateInTheTargetView()
+        InViewer(Sub()
+                     viewer.RadioButtonTarget.Checked = True
+                     ' dragged to 1 July 2009, day 181 of the project
+                     viewer.SplitCBars.SplitterDistance = CInt(181 * Field(viewer, "barScale"))
+                     Run(viewer, "SplitCBars_SplitterMoved", viewer.SplitCBars, Nothing)
+                     Assert.Equal(181, viewer.TrackBarDate.Value)
+                     Assert.Equal(New Date(2009, 7, 1), OBVOBEX.Module1.currentDate)
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub StatusesSiteAndZonesCanBeHidden()
         InViewer(Sub()
                      viewer.CheckShowCompleted.Checked = False
