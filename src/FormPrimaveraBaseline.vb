@@ -87,6 +87,7 @@ Public Class FormPrimaveraBaseline
         Catch ex As Exception
             MsgBox(ex.Message)
             FormP6Connection.ShowDialog()
+            Exit Sub
         End Try
 
         ButtonConnectP6.Enabled = False

@@ -19,8 +19,8 @@ Public Class PrimaveraTests
                    End Sub)
     End Sub
 
-    ''' <summary>Connects through the P6 connection dialog to the P6 database stand-in and loads its project.</summary>
-    Private Sub LoadP6(ByVal form As OBVOBEX.FormPrimaveraBaseline)
+    ''' <summary>Chooses P6, and has the P6 connection dialog, when it opens, name the P6 database stand-in.</summary>
+    Private Sub GiveP6Connection(ByVal form As OBVOBEX.FormPrimaveraBaseline)
         form.RadioButtonP6.Checked = True
         Dialogs.OnForm = Sub(f)
                              Dim connection As OBVOBEX.FormP6Connection = f
@@ -30,11 +30,29 @@ Public Class PrimaveraTests
                              connection.TextBoxPassword.Text = "privuser"
                              Run(connection, "ButtonOK_Click")
                          End Sub
+    End Sub
+
+    ''' <summary>Connects through the P6 connection dialog to the P6 database stand-in and loads its project.</summary>
+    Private Sub LoadP6(ByVal form As OBVOBEX.FormPrimaveraBaseline)
+        GiveP6Connection(form)
         Run(form, "ButtonConnectP6_Click")
         Assert.Equal({"TOWER"}, form.ComboBoxP6Baseline.Items.Cast(Of String)())
         form.ComboBoxP6Baseline.SelectedIndex = 0
         Assert.True(form.ButtonLoadP6baselineProject.Enabled)
         Run(form, "ButtonLoadP6baselineProject_Click")
+    End Sub
+
+    <Fact>
+    Public Sub AFailedP6ConnectLeavesConnectToTryTheConnectionTheDialogGave()
+        InBaseline(Sub(form)
+                       ' settings.xml names a server that can't be reached (a remote named pipe, refused at once on Mono)
+                       File.WriteAllText(Directory.GetCurrentDirectory() & "\settings.xml", "<root servername=""np:nohost"" dbname=""PMDB"" username=""privuser"" password=""privuser"" />")
+                       GiveP6Connection(form)
+                       Run(form, "ButtonConnectP6_Click")
+                       Assert.True(form.ButtonConnectP6.Enabled)
+                       Run(form, "ButtonConnectP6_Click")
+                       Assert.Equal({"TOWER"}, form.ComboBoxP6Baseline.Items.Cast(Of String)())
+                   End Sub)
     End Sub
 
     <Fact>
