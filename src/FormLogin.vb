@@ -14,10 +14,9 @@ Public Class FormLogin
             strsql = "User_email= '" & Replace(TextBoxEmail.Text, "'", "''") & "' AND " & "Password= '" & Replace(TextBoxPassword.Text, "'", "''") & "'"
             rst4.Filter = strsql
         Catch ex As Exception
-            If ex.Message = "Item cannot be found in the collection corresponding to the requested name or ordinal." Then
-                MsgBox("User Name and Password are not valid. Please try again")
-                Exit Sub
-            End If
+            'an unfiltered record set would log in its first user, whatever the error's wording
+            MsgBox("User Name and Password are not valid. Please try again")
+            Exit Sub
 
         End Try
 
@@ -27,7 +26,8 @@ Public Class FormLogin
             userEmail = rst4.Fields("user_email").Value
             loginCount = rst4.Fields("login_count_obvobex").Value
         Catch ex As Exception
-            If ex.Message = "Either BOF or EOF is True, or the current record has been deleted. Requested operation requires a current record." Then
+            'no record matched, whatever the error's wording
+            If rst4.EOF Then
                 MsgBox("User Name and Password are not valid. Please try again")
                 Exit Sub
             End If

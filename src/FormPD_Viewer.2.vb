@@ -20,6 +20,7 @@ Partial Public Class FormPD_Viewer
         Dim barStartX, barLength As Integer
         Dim baseStartX As Integer = 1010
         Dim spanLength, spanOffset As TimeSpan
+        If the_Font IsNot Nothing Then the_Font.Dispose()
         the_Font = New Font("Times New Roman", 12, FontStyle.Regular, GraphicsUnit.Pixel)
 
         ' The header band and the time bar are drawn only with the first row of a pass.
@@ -273,7 +274,7 @@ Partial Public Class FormPD_Viewer
         ' gives 225.
         ListBox_Done.Width = TrackBarDate.Width * 0.9 * TrackBarDate.Value / TrackBarDate.Maximum
         ListBox_Ahead.Left = ListBox_Done.Left + ListBox_Done.Width - 1
-        ListBox_Ahead.Width = TrackBarDate.Width * 0.8 - ListBox_Done.Width
+        ListBox_Ahead.Width = TrackBarDate.Width * 0.9 - ListBox_Done.Width
     End Sub
 
     ''' <summary>

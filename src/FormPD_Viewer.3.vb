@@ -93,7 +93,8 @@ Partial Public Class FormPD_Viewer
             theString = CStr(rsText.Fields("content").Value())
 
             ' The height is scaled like the geometry and rounded to whole pixels.
-            Me.the_Font = New Font("Times New Roman", CInt(fontSize * Me.XScale), FontStyle.Regular, GraphicsUnit.Pixel)
+            If Me.the_Font IsNot Nothing Then Me.the_Font.Dispose()
+            Me.the_Font = New Font("Times New Roman", Math.Max(1, CInt(fontSize * Me.XScale)), FontStyle.Regular, GraphicsUnit.Pixel)
 
             Me.thisG.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
             Me.thisG0.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
@@ -104,6 +105,8 @@ Partial Public Class FormPD_Viewer
 
         ' Assigned only after all three passes have drawn.
         Me.PB.Image = thisBitmap
+        blackPen.Dispose()
+        blackBrush.Dispose()
 
     End Sub
 
@@ -184,7 +187,8 @@ Partial Public Class FormPD_Viewer
             y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsText.Fields("y").Value - limitYmin + fontSize)) + Me.originYoffset
             theString = rsText.Fields("content").Value()
 
-            Me.the_Font = New Font("Times New Roman", CInt(fontSize * Me.XScale), FontStyle.Regular, GraphicsUnit.Pixel)
+            If Me.the_Font IsNot Nothing Then Me.the_Font.Dispose()
+            Me.the_Font = New Font("Times New Roman", Math.Max(1, CInt(fontSize * Me.XScale)), FontStyle.Regular, GraphicsUnit.Pixel)
 
             Me.thisG.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
             Me.thisG0.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
@@ -194,6 +198,8 @@ Partial Public Class FormPD_Viewer
         End While
 
         Me.PB.Image = thisBitmap
+        blackPen.Dispose()
+        blackBrush.Dispose()
 
     End Sub
 
@@ -362,7 +368,8 @@ Partial Public Class FormPD_Viewer
                     fontSize = CSng(rsText.Fields("ht").Value())
                     y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsText.Fields("y").Value - limitYmin + fontSize)) + Me.originYoffset
                     theString = CStr(rsText.Fields("content").Value())
-                    Me.the_Font = New Font("Times New Roman", CInt(fontSize * Me.XScale), FontStyle.Regular, GraphicsUnit.Pixel)
+                    If Me.the_Font IsNot Nothing Then Me.the_Font.Dispose()
+                    Me.the_Font = New Font("Times New Roman", Math.Max(1, CInt(fontSize * Me.XScale)), FontStyle.Regular, GraphicsUnit.Pixel)
                     Me.thisG.DrawString(theString, Me.the_Font, thisBrush, x1, y1, string_format)
                     If Not isFlashing Then Me.thisG0.DrawString(theString, Me.the_Font, thisBrush, x1, y1, string_format)
                     rsText.MoveNext()
@@ -377,6 +384,8 @@ Partial Public Class FormPD_Viewer
                     plannedPct = (currentDate - plannedStart).TotalDays / (plannedFinish - plannedStart).TotalDays * 100
                 End If
                 drawthisActivity(thisID, CStr(rsActs.Fields("activity_description").Value), pct, plannedPct, plannedStart, plannedFinish)
+                thisPen.Dispose()
+                thisBrush.Dispose()
             End If
 
             rsActs.MoveNext()

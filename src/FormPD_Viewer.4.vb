@@ -40,6 +40,7 @@ Partial Public Class FormPD_Viewer
         thisG.FillRectangle(thisBrush, New Rectangle(0, 0, 1400, 1000))
         thisG0.FillRectangle(thisBrush, New Rectangle(0, 0, 1400, 1000))
         activityG.FillRectangle(Brushes.White, New Rectangle(0, 0, 2020, 1000))
+        thisBrush.Dispose()
 
         ' Layers are drawn in this order, so lines end up above the boundary and the boundary
         ' above the background.
@@ -169,8 +170,8 @@ LOADERR:
             isToFlashProgressing = False
         End If
 
-        ' tempHold is set by findClicked so it can clear this checkbox without starting a second
-        ' redraw.
+        ' tempHold is set by findClicked and PBActs_MouseClick so they can clear this checkbox
+        ' without starting a second redraw.
         If tempHold = True Then Exit Sub
         If isLoaded = True Then applyResize()
     End Sub
@@ -256,11 +257,15 @@ LOADERR:
         ' under the cursor. With ActHeight 20, Y = 45 gives 1.75, which rounds to row 2, the row
         ' that starts at y = 40.
         clickActivityIndex = (e.Y - (ActHeight / 2)) / ActHeight
+        ' Flashing is cleared before the one redraw below, which would otherwise run again after
+        ' the box is drawn and erase it.
+        tempHold = True
+        CheckFlashProgressing.Checked = False
+        tempHold = False
         ' The redraw clears activityG, so the blue box has to be drawn after it.
         applyResize()
         activityG.DrawRectangle(Pens.Blue, New Rectangle(2, (clickActivityIndex * ActHeight) + 2, 395, ActHeight - 4))
         ActIDSelected(clickActivityIndex) = True
-        CheckFlashProgressing.Checked = False
         PBActs.Image = activityBitmap
     End Sub
 
@@ -276,7 +281,7 @@ LOADERR:
         showActivityCount()
         ' Turns splitter pixels into days. With barScale 2, a distance of 120 gives day 60. The
         ' result must stay within the track bar's Minimum and Maximum, or the TrackBar throws.
-        TrackBarDate.Value = SplitCBars.SplitterDistance / barScale
+        TrackBarDate.Value = Math.Min(SplitCBars.SplitterDistance / barScale, TrackBarDate.Maximum)
         effectOfDateChange()
 
     End Sub
@@ -391,6 +396,9 @@ LOADERR:
 
         ' tempHold keeps clearing the flash option from also triggering a redraw.
         tempHold = True
+        ' A click near no displayed line picks nothing: no earlier pick is shown again.
+        ActivityIDClicked = ""
+        clickActivityIndex = 0
         CheckFlashProgressing.Checked = False
         tempHold = False
 
@@ -472,6 +480,10 @@ LOADERR:
             SelectedActivityDetails(2) = "Description : " & clickedRecordset.Fields("activity_description").Value
             SelectedActivityDetails(3) = "Progress : " & clickedRecordset.Fields("pct").Value & "%"
 
+        Else
+            SelectedActivityDetails(1) = ""
+            SelectedActivityDetails(2) = ""
+            SelectedActivityDetails(3) = ""
         End If
         ' Modal. The highlight is cleared and redrawn only after the dialog closes.
         FormSelectedActivity.ShowDialog()

@@ -119,6 +119,7 @@ Partial Public Class FormPD_Viewer
         End If
         myPen.DashStyle = Drawing2D.DashStyle.Dash
         e.Graphics.DrawRectangle(myPen, myRect)
+        myPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -181,10 +182,10 @@ Partial Public Class FormPD_Viewer
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         changeControlsVisibility()
-        If isActivitiesHidden = True Then
-            ActivitiesToolStripMenuItem.Checked = True
+        If isSideBarHidden = True Then
+            ControlsToolStripMenuItem.Checked = False
         Else
-            ActivitiesToolStripMenuItem.Checked = False
+            ControlsToolStripMenuItem.Checked = True
         End If
     End Sub
 
@@ -778,8 +779,10 @@ Partial Public Class FormPD_Viewer
 
 
         myG = e.Graphics
-        outputImage = resizeThisImage(CType(outputImage, Bitmap), CInt(theWidth * AspectRatio) - 2, CInt(theHeight * AspectRatio) - 2)
-        myG.DrawImage(outputImage, PrintDocument1.DefaultPageSettings.Margins.Left, PrintDocument1.DefaultPageSettings.Margins.Top)
+        ' The page gets a scaled copy; outputImage stays whole for the next page or print.
+        Dim pageImage As Bitmap = resizeThisImage(CType(outputImage, Bitmap), CInt(theWidth * AspectRatio) - 2, CInt(theHeight * AspectRatio) - 2)
+        myG.DrawImage(pageImage, PrintDocument1.DefaultPageSettings.Margins.Left, PrintDocument1.DefaultPageSettings.Margins.Top)
+        pageImage.Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

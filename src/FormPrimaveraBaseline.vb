@@ -101,6 +101,7 @@ Public Class FormPrimaveraBaseline
         i = 0
         Do While (drp6.Read)
             ComboBoxP6Baseline.Items.Add(drp6.Item(0))
+            If i > UBound(P6ProjectIDs) Then ReDim Preserve P6ProjectIDs(2 * i)
             P6ProjectIDs(i) = drp6.Item(1)
             i = i + 1
         Loop
@@ -153,7 +154,7 @@ runP3Error:
                 P3Password = "<P3_PASSWORD>"
                 retVal = Me.m_p3session.login(P3Username, P3Password, True)
             End If
-            If Err.Number <> 0 Then GoTo open
+            If Err.Number <> 0 Or Not CBool(retVal) Then GoTo open
         End If
         Err.Clear()
         GroupBoxConnectP3.Enabled = False
@@ -284,6 +285,8 @@ open:
             pc = CADLayer(i)
             P3Activity = BL_Project.activities.item(pc)
             TargetToCompare = TAR_Project.activities.item(pc)
+            'an activity added since the target was saved compares with its own dates
+            If TargetToCompare Is Nothing Then TargetToCompare = P3Activity
             If P3Activity Is Nothing Then
 
             Else
@@ -307,7 +310,7 @@ open:
                 End If
                 sqlQuery = Replace(sqlQuery, "&", "")
                 sqlQuery = Replace(sqlQuery, Chr(34), "")
-                XMLfileString = XMLfileString & vbCrLf & "<z:row sql_query=" & Chr(34) & sqlQuery & Chr(34) & "/>"
+                XMLfileString = XMLfileString & vbCrLf & "<z:row sql_query=" & Chr(34) & System.Security.SecurityElement.Escape(sqlQuery) & Chr(34) & "/>"
             End If
         Next
 
@@ -374,8 +377,9 @@ open:
 
                 Dim task_name As String
                 Dim actual_percentage As Single
-                Dim target_start_date, target_end_date, early_start_date, early_end_date As Date
-                Dim act_start_date, act_end_date As Date
+                'Object, not Date: a date the task does not have comes as DBNull and is sent as null
+                Dim target_start_date, target_end_date, early_start_date, early_end_date As Object
+                Dim act_start_date, act_end_date As Object
 
                 If drp6.HasRows Then
                     While drp6.Read
@@ -389,20 +393,20 @@ open:
                             Case 100
                                 act_start_date = drp6.Item("act_start_date")
                                 act_end_date = drp6.Item("act_end_date")
-                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f,a_s,a_f) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "','" & CStr(target_start_date) & "','" & _
-                                CStr(target_end_date) & "','" & CStr(early_start_date) & "','" & CStr(early_end_date) & "','" & CStr(act_start_date) & "','" & CStr(act_end_date) & "')"
+                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f,a_s,a_f) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
+                                SqlDate(target_end_date) & "," & SqlDate(early_start_date) & "," & SqlDate(early_end_date) & "," & SqlDate(act_start_date) & "," & SqlDate(act_end_date) & ")"
                             Case Is > 0
                                 act_start_date = drp6.Item("act_start_date")
-                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f,a_s) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "','" & CStr(target_start_date) & "','" & _
-                                CStr(target_end_date) & "','" & CStr(early_start_date) & "','" & CStr(early_end_date) & "','" & CStr(act_start_date) & "')"
+                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f,a_s) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
+                                SqlDate(target_end_date) & "," & SqlDate(early_start_date) & "," & SqlDate(early_end_date) & "," & SqlDate(act_start_date) & ")"
                             Case 0
-                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "','" & CStr(target_start_date) & "','" & _
-                                CStr(target_end_date) & "','" & CStr(early_start_date) & "','" & CStr(early_end_date) & "')"
+                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
+                                SqlDate(target_end_date) & "," & SqlDate(early_start_date) & "," & SqlDate(early_end_date) & ")"
                         End Select
 
                         sqlQuery = Replace(sqlQuery, "&", "")
                         sqlQuery = Replace(sqlQuery, Chr(34), "")
-                        XMLfileString = XMLfileString & vbCrLf & "<z:row sql_query=" & Chr(34) & sqlQuery & Chr(34) & "/>"
+                        XMLfileString = XMLfileString & vbCrLf & "<z:row sql_query=" & Chr(34) & System.Security.SecurityElement.Escape(sqlQuery) & Chr(34) & "/>"
 
                         Exit While
                     End While
@@ -411,6 +415,7 @@ open:
                 drp6.Close()
 
             Next
+            conp.Close()
             endXML()
 
             startXML()
@@ -429,6 +434,11 @@ open:
     Private Sub ComboBoxP6Baseline_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxP6Baseline.SelectionChangeCommitted
 
     End Sub
+
+    Private Function SqlDate(ByVal value As Object) As String
+        If IsDBNull(value) Then Return "null"
+        Return "'" & CStr(CDate(value)) & "'"
+    End Function
 
     Private Function SqlText(ByVal value As String) As String
         If value Is Nothing Then Return String.Empty

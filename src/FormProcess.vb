@@ -57,9 +57,9 @@ Public Class FormProcess
     RemoteRecord.Open(xmlTemp2)
 
     numOfRemoteLayers = 0
+    layersData = RemoteRecord.Clone(LockTypeEnum.adLockUnspecified)
     'check if record is empty
     If RemoteRecord.RecordCount > 0 Then
-      layersData = RemoteRecord.Clone(LockTypeEnum.adLockUnspecified)
       numOfRemoteLayers = RemoteRecord.RecordCount
     End If
   End Sub
@@ -118,7 +118,7 @@ Public Class FormProcess
     Me.Refresh()
     For Each acadEntity In acadDoc.modelspace
       indexCount += 1
-      layerName = "activity_id='" & acadEntity.layer & "'"
+      layerName = "activity_id='" & Replace(CStr(acadEntity.layer), "'", "''") & "'"
       filteredLayerData = layersData.Clone(LockTypeEnum.adLockUnspecified)
       filteredLayerData.Filter = layerName
 
@@ -137,8 +137,8 @@ Public Class FormProcess
             cy = a1(1)
             x2 = a2(0)
             y2 = a2(1)
-            sqlQuery = "insert into OBVOBEX_lines (project_id,activity_id,x1,y1,x2,y2) values(" & projectID & ",'" & layerName & "','" & cx & "','" & cy & "','" & x2 & "','" & y2 & "')"
-            XMLfileString += vbNewLine & "<z:row sql_query=""" & sqlQuery & """" & "/>"
+            sqlQuery = "insert into OBVOBEX_lines (project_id,activity_id,x1,y1,x2,y2) values(" & projectID & ",'" & layerName & "','" & numberText(cx) & "','" & numberText(cy) & "','" & numberText(x2) & "','" & numberText(y2) & "')"
+            XMLfileString += vbNewLine & "<z:row sql_query=""" & System.Security.SecurityElement.Escape(sqlQuery) & """" & "/>"
 
           Case "ACDBARC"
             itemCount += 1
@@ -150,9 +150,9 @@ Public Class FormProcess
             ra = acadEntity.radius
 
             sqlQuery = "insert into OBVOBEX_arcs (project_id,activity_id,c_x,c_y,s_angle,e_angle,radius) " & _
-              "values(" & projectID & ",'" & layerName & "','" & cx & "','" & cy & "','" & sa & "','" & ea & _
-              "','" & ra & "')"
-            XMLfileString += vbNewLine & "<z:row sql_query=""" & sqlQuery & """" & "/>"
+              "values(" & projectID & ",'" & layerName & "','" & numberText(cx) & "','" & numberText(cy) & "','" & numberText(sa) & "','" & numberText(ea) & _
+              "','" & numberText(ra) & "')"
+            XMLfileString += vbNewLine & "<z:row sql_query=""" & System.Security.SecurityElement.Escape(sqlQuery) & """" & "/>"
 
           Case "ACDBCIRCLE"
             'each circle is a 0 to 360 arc
@@ -165,9 +165,9 @@ Public Class FormProcess
             ra = acadEntity.radius
 
             sqlQuery = "insert into OBVOBEX_arcs (project_id,activity_id,c_x,c_y,s_angle,e_angle,radius) " & _
-              "values(" & projectID & ",'" & layerName & "','" & cx & "','" & cy & "','" & sa & "','" & ea & _
-              "','" & ra & "')"
-            XMLfileString += vbNewLine & "<z:row sql_query=""" & sqlQuery & """" & "/>"
+              "values(" & projectID & ",'" & layerName & "','" & numberText(cx) & "','" & numberText(cy) & "','" & numberText(sa) & "','" & numberText(ea) & _
+              "','" & numberText(ra) & "')"
+            XMLfileString += vbNewLine & "<z:row sql_query=""" & System.Security.SecurityElement.Escape(sqlQuery) & """" & "/>"
 
           Case "ACDBTEXT"
             itemCount += 1
@@ -178,13 +178,13 @@ Public Class FormProcess
             textRotation = acadEntity.rotation
             textHeight = acadEntity.height
             sqlQuery = "insert into OBVOBEX_text (project_id,activity_id,x,y,content,ht,rotation) " & _
-              "values(" & projectID & ",'" & layerName & "','" & cx & "','" & cy & "','" & txString & _
-              "','" & textHeight & "','" & textRotation & "')"
-            XMLfileString += vbNewLine & "<z:row sql_query=""" & sqlQuery & """" & "/>"
+              "values(" & projectID & ",'" & layerName & "','" & numberText(cx) & "','" & numberText(cy) & "','" & txString & _
+              "','" & numberText(textHeight) & "','" & numberText(textRotation) & "')"
+            XMLfileString += vbNewLine & "<z:row sql_query=""" & System.Security.SecurityElement.Escape(sqlQuery) & """" & "/>"
 
         End Select
 
-        If (itemCount > 0) And (itemCount Mod 500 = 0) Then
+        If (itemCount > loopCount) And (itemCount Mod 500 = 0) Then
           loopCount += 500
           LabelCount.Text = "Processing " & CStr(loopCount) & " of " & CStr(AutoCADobjectCount)
           Me.Refresh()

@@ -32,7 +32,7 @@ Public Class FormProjects
         limitYmax = acadDoc.limits(3)
 
         startXML()
-        sqlQuery = "update OBVOBEX_projects set xmin='" & limitXmin & "', ymin='" & limitYmin & "',xmax='" & limitXmax & "',ymax='" & limitYmax & "' where project_id='" & projectID & "'"
+        sqlQuery = "update OBVOBEX_projects set xmin='" & numberText(limitXmin) & "', ymin='" & numberText(limitYmin) & "',xmax='" & numberText(limitXmax) & "',ymax='" & numberText(limitYmax) & "' where project_id='" & projectID & "'"
         XMLfileString = XMLfileString & vbCrLf & "<z:row sql_query=" & Chr(34) & sqlQuery & Chr(34) & "/>"
         endXML()
 
@@ -186,7 +186,7 @@ Public Class FormProjects
         Dim MyDirInfo As New DirectoryInfo(dir)
         MyDirInfo.Create()
 
-        acadDoc.saveas(dir & "\" & ProjectName & " _ " & ProjectDataDate.Day & "-" & ProjectDataDate.Month & "-" & ProjectDataDate.Year & ".dwg")
+        acadDoc.saveas(dir & "\" & String.Join("_", ProjectName.Split(Path.GetInvalidFileNameChars())) & " _ " & ProjectDataDate.Day & "-" & ProjectDataDate.Month & "-" & ProjectDataDate.Year & ".dwg")
 
     End Sub
 
@@ -230,8 +230,8 @@ Public Class FormProjects
         markerSize = 0.003 * (acadDoc.limits(2) - acadDoc.limits(0))
 
         acadDoc.SendCommand("-layer" & vbCr & "M" & vbCr & "Progress Drawing" & vbCr & vbCr)
-        acadDoc.SendCommand("rectang" & vbCr & acadDoc.limits(0) & "," & acadDoc.limits(1) & vbCr & acadDoc.limits(2) & "," & acadDoc.limits(3) & vbCr)
-        acadDoc.SendCommand("rectang" & vbCr & acadDoc.limits(2) & "," & acadDoc.limits(1) & vbCr & acadDoc.limits(2) + 0.2 * (acadDoc.limits(2) - acadDoc.limits(0)) & "," & acadDoc.limits(3) & vbCr)
+        acadDoc.SendCommand("rectang" & vbCr & numberText(acadDoc.limits(0)) & "," & numberText(acadDoc.limits(1)) & vbCr & numberText(acadDoc.limits(2)) & "," & numberText(acadDoc.limits(3)) & vbCr)
+        acadDoc.SendCommand("rectang" & vbCr & numberText(acadDoc.limits(2)) & "," & numberText(acadDoc.limits(1)) & vbCr & numberText(acadDoc.limits(2) + 0.2 * (acadDoc.limits(2) - acadDoc.limits(0))) & "," & numberText(acadDoc.limits(3)) & vbCr)
 
         acadDoc.SendCommand("zoom" & vbCr & "e" & vbCr)
 
@@ -250,7 +250,7 @@ Public Class FormProjects
         TEXTheight = textSpacing
         DrawText()
 
-        acadDoc.SendCommand("line" & vbCr & acadDoc.limits(2) & "," & thisY - 0.5 * textSpacing & vbCr & acadDoc.limits(2) + 0.2 * (acadDoc.limits(2) - acadDoc.limits(0)) & "," & thisY - 0.5 * textSpacing & vbCr & vbCr)
+        acadDoc.SendCommand("line" & vbCr & numberText(acadDoc.limits(2)) & "," & numberText(thisY - 0.5 * textSpacing) & vbCr & numberText(acadDoc.limits(2) + 0.2 * (acadDoc.limits(2) - acadDoc.limits(0))) & "," & numberText(thisY - 0.5 * textSpacing) & vbCr & vbCr)
 
         thisY = thisY - 2 * textSpacing
         TEXTinPoint(1) = thisY
@@ -264,7 +264,7 @@ Public Class FormProjects
         textTEXT = "Data Date : " & ProjectDataDate.Day & "/" & ProjectDataDate.Month & "/" & ProjectDataDate.Year
         DrawText()
 
-        acadDoc.SendCommand("line" & vbCr & acadDoc.limits(2) & "," & thisY - 0.5 * textSpacing & vbCr & acadDoc.limits(2) + 0.2 * (acadDoc.limits(2) - acadDoc.limits(0)) & "," & thisY - 0.5 * textSpacing & vbCr & vbCr)
+        acadDoc.SendCommand("line" & vbCr & numberText(acadDoc.limits(2)) & "," & numberText(thisY - 0.5 * textSpacing) & vbCr & numberText(acadDoc.limits(2) + 0.2 * (acadDoc.limits(2) - acadDoc.limits(0))) & "," & numberText(thisY - 0.5 * textSpacing) & vbCr & vbCr)
         thisY = thisY - 2 * textSpacing
         TEXTinPoint(1) = thisY
 
@@ -279,11 +279,11 @@ Public Class FormProjects
         DrawText()
 
         'draw a line
-        acadDoc.SendCommand("line" & vbCr & acadDoc.limits(2) & "," & thisY - 0.5 * textSpacing & vbCr & acadDoc.limits(2) + 0.2 * (acadDoc.limits(2) - acadDoc.limits(0)) & "," & thisY - 0.5 * textSpacing & vbCr & vbCr)
+        acadDoc.SendCommand("line" & vbCr & numberText(acadDoc.limits(2)) & "," & numberText(thisY - 0.5 * textSpacing) & vbCr & numberText(acadDoc.limits(2) + 0.2 * (acadDoc.limits(2) - acadDoc.limits(0))) & "," & numberText(thisY - 0.5 * textSpacing) & vbCr & vbCr)
         thisY = thisY - 2 * textSpacing
 
         'draw complete etc.
-        acadDoc.SendCommand("line" & vbCr & acadDoc.limits(2) + textSpacing & "," & thisY & vbCr & acadDoc.limits(2) + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0)) & "," & thisY & vbCr & vbCr)
+        acadDoc.SendCommand("line" & vbCr & numberText(acadDoc.limits(2) + textSpacing) & "," & numberText(thisY) & vbCr & numberText(acadDoc.limits(2) + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0))) & "," & numberText(thisY) & vbCr & vbCr)
         acadDoc.SendCommand("chprop" & vbCr & "l" & vbCr & vbCr & "c" & vbCr & "3" & vbCr & vbCr)
         TEXTinPoint(0) = thisX + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0))
         TEXTinPoint(1) = thisY
@@ -297,7 +297,7 @@ Public Class FormProjects
         TEXTheight = textSpacing / 2
         DrawText()
 
-        acadDoc.SendCommand("line" & vbCr & acadDoc.limits(2) + textSpacing & "," & thisY & vbCr & acadDoc.limits(2) + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0)) & "," & thisY & vbCr & vbCr)
+        acadDoc.SendCommand("line" & vbCr & numberText(acadDoc.limits(2) + textSpacing) & "," & numberText(thisY) & vbCr & numberText(acadDoc.limits(2) + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0))) & "," & numberText(thisY) & vbCr & vbCr)
         acadDoc.SendCommand("chprop" & vbCr & "l" & vbCr & vbCr & "c" & vbCr & "2" & vbCr & vbCr)
 
         thisY = thisY - 1 * textSpacing
@@ -306,7 +306,7 @@ Public Class FormProjects
         TEXTheight = textSpacing / 2
         DrawText()
 
-        acadDoc.SendCommand("line" & vbCr & acadDoc.limits(2) + textSpacing & "," & thisY & vbCr & acadDoc.limits(2) + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0)) & "," & thisY & vbCr & vbCr)
+        acadDoc.SendCommand("line" & vbCr & numberText(acadDoc.limits(2) + textSpacing) & "," & numberText(thisY) & vbCr & numberText(acadDoc.limits(2) + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0))) & "," & numberText(thisY) & vbCr & vbCr)
         acadDoc.SendCommand("chprop" & vbCr & "l" & vbCr & vbCr & "c" & vbCr & "8" & vbCr & vbCr)
 
         thisY = thisY - 1 * textSpacing
@@ -315,7 +315,7 @@ Public Class FormProjects
         TEXTheight = textSpacing / 2
         DrawText()
 
-        acadDoc.SendCommand("line" & vbCr & acadDoc.limits(2) + textSpacing & "," & thisY & vbCr & acadDoc.limits(2) + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0)) & "," & thisY & vbCr & vbCr)
+        acadDoc.SendCommand("line" & vbCr & numberText(acadDoc.limits(2) + textSpacing) & "," & numberText(thisY) & vbCr & numberText(acadDoc.limits(2) + 0.05 * (acadDoc.limits(2) - acadDoc.limits(0))) & "," & numberText(thisY) & vbCr & vbCr)
         acadDoc.SendCommand("chprop" & vbCr & "l" & vbCr & vbCr & "c" & vbCr & "1" & vbCr & vbCr)
 
         Dim delayMargin As Double
@@ -330,7 +330,7 @@ Public Class FormProjects
             SL = LayersData(3, thisAct - 1)
             FL = LayersData(4, thisAct - 1)
 
-            If FL < ProjectDataDate Then
+            If FL <= ProjectDataDate Then
                 v = 100
             ElseIf SL > ProjectDataDate Then
                 v = 0
@@ -350,7 +350,7 @@ Public Class FormProjects
             End If
 
             acadDoc.SendCommand("-color" & vbCr & thisAct & vbCr)
-            acadDoc.SendCommand("donut" & vbCr & "0" & vbCr & markerSize & vbCr & thisX + textSpacing / 2 & "," & thisY + textSpacing / 2 & vbCr & vbCr)
+            acadDoc.SendCommand("donut" & vbCr & "0" & vbCr & numberText(markerSize) & vbCr & numberText(thisX + textSpacing / 2) & "," & numberText(thisY + textSpacing / 2) & vbCr & vbCr)
             acadDoc.SendCommand("-color" & vbCr & "7" & vbCr)
             TEXTinPoint(0) = thisX + textSpacing
             TEXTinPoint(1) = thisY
@@ -429,7 +429,7 @@ Public Class FormProjects
 
                         thisPt = item.startpoint
                         acadDoc.SendCommand("-color" & vbCr & thisAct & vbCr)
-                        acadDoc.SendCommand("donut" & vbCr & "0" & vbCr & markerSize & vbCr & thisPt(0) & "," & thisPt(1) & vbCr & vbCr)
+                        acadDoc.SendCommand("donut" & vbCr & "0" & vbCr & numberText(markerSize) & vbCr & numberText(thisPt(0)) & "," & numberText(thisPt(1)) & vbCr & vbCr)
 
                     End If
 

@@ -65,6 +65,7 @@ Module Module1
         Dim bm_dest As New Bitmap(xSize, ySize)
         Dim gr_dest As Graphics = Graphics.FromImage(bm_dest)
         gr_dest.DrawImage(bm_source, 0, 0, bm_dest.Width + 1, bm_dest.Height + 1)
+        gr_dest.Dispose()
         Return bm_dest
     End Function
 #End Region
@@ -203,6 +204,11 @@ Module Module1
         xmlHTTP.send(Doc)
     End Sub
 
+    'A number as AutoCAD's command line and the server read it: a decimal point whatever the culture
+    Public Function numberText(ByVal value As Object) As String
+        Return Convert.ToString(value, Globalization.CultureInfo.InvariantCulture)
+    End Function
+
     Public Function CropImage(ByVal SrcBmp As Bitmap, ByVal NewSize As Size, ByVal StartPoint As Point) As Bitmap
         Dim SrcRect As New Rectangle(StartPoint.X, StartPoint.Y, NewSize.Width, NewSize.Height)
         Dim DstRect As New Rectangle(0, 0, NewSize.Width, NewSize.Height)
@@ -210,6 +216,7 @@ Module Module1
         Dim g As Graphics = Graphics.FromImage(DstBmp)
         ' Draw specified rectangle part of SrcBmp over all of DstBmp
         g.DrawImage(SrcBmp, DstRect, SrcRect, GraphicsUnit.Pixel)
+        g.Dispose()
         Return DstBmp
     End Function
 

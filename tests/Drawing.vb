@@ -17,7 +17,7 @@ Public Module Drawing
         pairs(0, "LINE", 8, "A200", 10, 10, 20, 30, 11, 40, 21, 30)
         pairs(0, "CIRCLE", 8, "A200", 10, 70, 20, 20, 40, 4)
         pairs(0, "LINE", 8, "A300", 10, 60, 20, 40, 11, 90, 21, 40)
-        pairs(0, "TEXT", 8, "A300", 10, 60, 20, 42, 40, 2, 1, "Block C", 50, 0)
+        pairs(0, "TEXT", 8, "A300", 10, 60, 20, 42, 40, 2, 1, "Block C & D <2>", 50, 0)
         For i As Integer = 1 To extraLines
             pairs(0, "LINE", 8, "BACKGROUND", 10, 0, 20, i, 11, 1, 21, i)
         Next

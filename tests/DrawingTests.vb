@@ -16,7 +16,14 @@ Public Class DrawingTests
     <Fact>
     Public Sub ProgressDrawingColoursTheLayersAndDrawsTheLegend()
         AttachedProject()
-        Run(Forms.FormProjects, "ButtonViewCAD_Click")
+        ' on a machine whose culture writes a decimal comma
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Run(Forms.FormProjects, "ButtonViewCAD_Click")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
 
         Dim saved As String = File.ReadAllText(Directory.GetFiles(Directory.GetCurrentDirectory(), "Tower _ 15-3-2009.dwg", SearchOption.AllDirectories).Single())
         Assert.Contains("-layer s A100 c 3", saved)

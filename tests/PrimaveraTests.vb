@@ -56,8 +56,20 @@ Public Class PrimaveraTests
     End Sub
 
     <Fact>
+    Public Sub P6ConnectListsADatabaseOfMoreThan501Projects()
+        Server.P6.Execute("with recursive n(x) as (select 2 union all select x + 1 from n where x < 600) insert into project select x, 'P' || x, '2009-03-15' from n")
+        InBaseline(Sub(form)
+                       GiveP6Connection(form)
+                       Run(form, "ButtonConnectP6_Click")
+                       Assert.Equal(600, form.ComboBoxP6Baseline.Items.Count)
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub P6BaselineLoadsTheActivitiesOfTheDrawingsLayers()
         Server.P6.Execute("insert into task values (9, 1, 'ZONES2', 'Not in the drawing', 0, '2009-01-01', '2009-01-02', '2009-01-01', '2009-01-02', null, null)")
+        ' A200's progress is a physical percent: it has no actual start yet
+        Server.P6.Execute("update task set act_start_date = null where task_code = 'A200'")
         InBaseline(AddressOf LoadP6)
 
         ' the connection was kept where the next connect reads it
@@ -69,7 +81,7 @@ Public Class PrimaveraTests
         Dim rows As List(Of Object()) = Server.Rows("select activity_id, pct, activity_description, e_s, e_f, p_s, p_f, a_s, a_f from OBVOBEX_layers order by activity_id")
         Assert.Equal({"A100", "A200", "A300"}, rows.Select(Function(r) r(0)))
         Assert.Equal({"A100", 100.0, "Foundations", "2009-01-05 00:00:00", "2009-02-01 00:00:00", "2009-01-05 00:00:00", "2009-02-01 00:00:00", "2009-01-06 00:00:00", "2009-02-03 00:00:00"}, rows(0))
-        Assert.Equal({"A200", 40.0, "Frame", "2009-02-01 00:00:00", "2009-05-01 00:00:00", "2009-02-05 00:00:00", "2009-05-10 00:00:00", "2009-02-10 00:00:00", DBNull.Value}, rows(1))
+        Assert.Equal({"A200", 40.0, "Frame", "2009-02-01 00:00:00", "2009-05-01 00:00:00", "2009-02-05 00:00:00", "2009-05-10 00:00:00", DBNull.Value, DBNull.Value}, rows(1))
         Assert.Equal(DBNull.Value, rows(2)(7))
         Assert.Equal({1L, "2009-03-15 00:00:00"}, Server.Rows("select primavera_status, project_data_date from OBVOBEX_projects")(0))
     End Sub

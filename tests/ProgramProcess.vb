@@ -8,10 +8,12 @@ Public Class ProgramProcess
 
     Private ReadOnly program As Process
 
-    Public Sub New(ByVal proxyPort As Integer)
+    ''' <summary>Starts the program; language, where given, is its LANG (its culture on Mono).</summary>
+    Public Sub New(ByVal proxyPort As Integer, Optional ByVal language As String = Nothing)
         Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OBVOBEX.exe") & """") With {.UseShellExecute = False, .WorkingDirectory = Directory.GetCurrentDirectory()}
         start.EnvironmentVariables("http_proxy") = "http://127.0.0.1:" & proxyPort
         start.EnvironmentVariables("MONO_IOMAP") = "all"
+        If language IsNot Nothing Then start.EnvironmentVariables("LANG") = language
         program = Process.Start(start)
     End Sub
 

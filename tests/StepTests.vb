@@ -42,11 +42,13 @@ Public Class StepTests
         Assert.Equal(0L, Scalar("select autocad_status from OBVOBEX_projects"))
     End Sub
 
-    Private Sub Process(ByVal done As String)
+    Private Sub Process(ByVal done As String, Optional ByVal activities As Boolean = True, Optional ByVal language As String = Nothing)
         File.WriteAllText(Path.Combine(Server.DrawingFolder, "7.DWG"), Dxf())
-        Sql("insert into OBVOBEX_layers (project_id, activity_id, pct, activity_description, e_s, e_f, p_s, p_f) values (7, 'A100', 0, 'Foundations', '2009-01-05', '2009-02-01', '2009-01-05', '2009-02-01')")
-        Sql("insert into OBVOBEX_layers (project_id, activity_id, pct, activity_description, e_s, e_f, p_s, p_f) values (7, 'A300', 0, 'Roof', '2009-03-01', '2009-04-01', '2009-03-01', '2009-04-01')")
-        Using program As New ProgramProcess(Port)
+        If activities Then
+            Sql("insert into OBVOBEX_layers (project_id, activity_id, pct, activity_description, e_s, e_f, p_s, p_f) values (7, 'A100', 0, 'Foundations', '2009-01-05', '2009-02-01', '2009-01-05', '2009-02-01')")
+            Sql("insert into OBVOBEX_layers (project_id, activity_id, pct, activity_description, e_s, e_f, p_s, p_f) values (7, 'A300', 0, 'Roof', '2009-03-01', '2009-04-01', '2009-03-01', '2009-04-01')")
+        End If
+        Using program As New ProgramProcess(Port, language)
             program.LogIn("planner@example.com", "planner")
             program.Click("My Projects", 20, 10)
             program.Click("Process...")
@@ -60,12 +62,22 @@ Public Class StepTests
     <Fact>
     Public Sub Step3ReadsTheDrawingIntoTheServer()
         Project(", autocad_status, primavera_status", ", 1, 1")
-        Process("OBVOBEX")
+        ' on a machine whose culture writes a decimal comma
+        Process("OBVOBEX", language:="de_DE.UTF-8")
 
         ' BACKGROUND, ZONES and the layers with activities; A200 has none
         Assert.Equal({"A100", "A300", "BACKGROUND", "ZONES"}, Server.Rows("select activity_id from OBVOBEX_lines order by activity_id").Select(Function(r) r(0)))
         Assert.Equal({25.0, 20.0, 0.0, Math.Round(Math.PI / 2, 6), 5.0}, Server.Rows("select c_x, c_y, s_angle, e_angle, radius from OBVOBEX_arcs")(0).Select(Function(v) Math.Round(CDbl(v), 6)))
-        Assert.Equal({"Block C", 2.0}, Server.Rows("select content, ht from OBVOBEX_text where activity_id = 'A300'")(0))
+        Assert.Equal({"Block C & D <2>", 2.0}, Server.Rows("select content, ht from OBVOBEX_text where activity_id = 'A300'")(0))
+        Assert.Equal(1L, Scalar("select process_status from OBVOBEX_projects"))
+    End Sub
+
+    <Fact>
+    Public Sub Step3ReadsTheSiteAndZonesOfADrawingWithNoActivities()
+        Project(", autocad_status, primavera_status", ", 1, 1")
+        Process("OBVOBEX", activities:=False)
+
+        Assert.Equal({"BACKGROUND", "ZONES"}, Server.Rows("select activity_id from OBVOBEX_lines order by activity_id").Select(Function(r) r(0)))
         Assert.Equal(1L, Scalar("select process_status from OBVOBEX_projects"))
     End Sub
 

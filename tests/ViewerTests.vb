@@ -107,6 +107,23 @@ Public Class ViewerTests
                      Run(viewer, "SplitCBars_SplitterMoved", viewer.SplitCBars, Nothing)
                      Assert.Equal(181, viewer.TrackBarDate.Value)
                      Assert.Equal(New Date(2009, 7, 1), OBVOBEX.Module1.currentDate)
+                     ' dragged to its right end, past the project's finish
+                     viewer.SplitCBars.SplitterDistance = viewer.SplitCBars.Width - viewer.SplitCBars.SplitterWidth - viewer.SplitCBars.Panel2MinSize
+                     Run(viewer, "SplitCBars_SplitterMoved", viewer.SplitCBars, Nothing)
+                     Assert.Equal(viewer.TrackBarDate.Maximum, viewer.TrackBarDate.Value)
+                     Assert.Equal(New Date(2009, 12, 31), OBVOBEX.Module1.currentDate)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TextTooSmallToSeeLeavesTheSiteZonesAndActivitiesDrawn()
+        Sql("insert into OBVOBEX_text values (7, 'BACKGROUND', 5, 5, 'tiny', 0.01, 0)")
+        Sql("insert into OBVOBEX_text values (7, 'ZONES', 5, 45, 'tiny', 0.01, 0)")
+        InViewer(Sub()
+                     Assert.Equal(Color.Lime.ToArgb(), ColourAt(25, 10).ToArgb())
+                     viewer.CheckBoxBoundary.Checked = True
+                     Assert.Equal(Color.Gray.ToArgb(), ColourAt(50, 45).ToArgb())
+                     Assert.Equal(Color.Lime.ToArgb(), ColourAt(25, 10).ToArgb())
                  End Sub)
     End Sub
 
@@ -140,6 +157,10 @@ Public Class ViewerTests
                      Dialogs.OnForm = Sub(f) shown = CType(f, OBVOBEX.FormSelectedActivity).ListBoxActivity.Items.Cast(Of String)().ToArray()
                      Run(viewer, "PB_MouseClick", viewer.PB, at(25, 30.2))
                      Assert.Equal({"Activity ID : A200", "Description : Frame", "Progress : 40%"}, shown)
+                     ' near no line of a listed activity: nothing is picked (the dialog is made anew)
+                     Forms.FormSelectedActivity.Dispose()
+                     Run(viewer, "PB_MouseClick", viewer.PB, at(50, 45))
+                     Assert.Empty(shown.Where(Function(s) s <> ""))
 
                      Run(viewer, "ToolStripMenuItem2_Click")
                      Run(viewer, "PB_MouseClick", viewer.PB, at(50, 25))
@@ -228,7 +249,12 @@ Public Class ViewerTests
         ' the saved view, as PrintPage scaled it, stands on the white page inside its one-inch
         ' margins: it differs from the page there far less than from a blank page (the page's
         ' resampling may shift a pixel sideways)
-        Dim view As Bitmap = Field(viewer, "outputImage")
+        Dim whole As Bitmap = Field(viewer, "outputImage")
+        Dim settings As Printing.PageSettings = viewer.PrintDocument1.DefaultPageSettings
+        Dim ratio As Double = Math.Min((settings.PaperSize.Width - 200) / whole.Width, (settings.PaperSize.Height - 200) / whole.Height)
+        Dim view As Bitmap = OBVOBEX.Module1.resizeThisImage(whole, CInt(whole.Width * ratio) - 2, CInt(whole.Height * ratio) - 2)
+        ' the page is drawn from a scaled copy: the saved view itself keeps its size
+        Assert.Equal(viewer.PB.Width + 3, whole.Width)
         Assert.InRange(view.Width, 500, 827 - 200)
         Dim difference As Func(Of Color, Color, Integer) = Function(a, b) Math.Abs(CInt(a.R) - b.R) + Math.Abs(CInt(a.G) - b.G) + Math.Abs(CInt(a.B) - b.B)
         Dim fromPage, fromBlank As Long
