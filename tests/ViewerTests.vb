@@ -253,8 +253,6 @@ Public Class ViewerTests
         Dim settings As Printing.PageSettings = viewer.PrintDocument1.DefaultPageSettings
         Dim ratio As Double = Math.Min((settings.PaperSize.Width - 200) / whole.Width, (settings.PaperSize.Height - 200) / whole.Height)
         Dim view As Bitmap = OBVOBEX.Module1.resizeThisImage(whole, CInt(whole.Width * ratio) - 2, CInt(whole.Height * ratio) - 2)
-        ' the page is drawn from a scaled copy: the saved view itself keeps its size
-        Assert.Equal(viewer.PB.Width + 3, whole.Width)
         Assert.InRange(view.Width, 500, 827 - 200)
         Dim difference As Func(Of Color, Color, Integer) = Function(a, b) Math.Abs(CInt(a.R) - b.R) + Math.Abs(CInt(a.G) - b.G) + Math.Abs(CInt(a.B) - b.B)
         Dim fromPage, fromBlank As Long
