@@ -81,7 +81,7 @@ Partial Public Class FormPD_Viewer
 
     Private Sub getLineData()
         Dim xmlDoc As New MSXML2.DOMDocument
-        Dim myXML As New MSXML2.XMLHTTP
+        Dim xmlHTTP As New MSXML2.XMLHTTP
         Dim loadedXML As MSXML2.DOMDocument
 
         ' Any failure in the request or load shows the message, and End then closes the whole
@@ -93,60 +93,60 @@ Partial Public Class FormPD_Viewer
         Me.Refresh()
         ' The last argument False makes the request synchronous, so send returns only after the
         ' response arrives.
-        myXML.open("GET", webXML_Path & "send_PD_lines_data.asp?project_id=" & projectID, False)
-        myXML.send(xmlDoc.xml)
+        xmlHTTP.open("GET", webXML_Path & "send_PD_lines_data.asp?project_id=" & projectID, False)
+        xmlHTTP.send(xmlDoc.xml)
 
         loadedXML = New MSXML2.DOMDocument
-        loadedXML.load(myXML.responseStream)
+        loadedXML.load(xmlHTTP.responseStream)
         ' The recordset is opened straight from the loaded XML document, so the server must reply
         ' in a form ADO can read as a recordset.
         rstLines.Open(loadedXML)
 
         Exit Sub
 LOADERR:
-        MsgBox("Unable to Connect OBVOBEX Server." & Chr(13) & Chr(10) & "Please check your internet connection and try again.", MsgBoxStyle.Critical, "Internet Connection Error")
+        MsgBox("Unable to Connect OBVOBEX Server." & vbCrLf & "Please check your internet connection and try again.", MsgBoxStyle.Critical, "Internet Connection Error")
         End
     End Sub
 
     Private Sub getArcData()
         Dim xmlDoc As New MSXML2.DOMDocument
-        Dim myXML As New MSXML2.XMLHTTP
+        Dim xmlHTTP As New MSXML2.XMLHTTP
         Dim loadedXML As MSXML2.DOMDocument
 
         On Error GoTo LOADERR
         Me.Show()
         Me.Refresh()
-        myXML.open("GET", webXML_Path & "send_PD_arcs_data.asp?project_id=" & projectID, False)
-        myXML.send(xmlDoc.xml)
+        xmlHTTP.open("GET", webXML_Path & "send_PD_arcs_data.asp?project_id=" & projectID, False)
+        xmlHTTP.send(xmlDoc.xml)
 
         loadedXML = New MSXML2.DOMDocument
-        loadedXML.load(myXML.responseStream)
+        loadedXML.load(xmlHTTP.responseStream)
         rstArcs.Open(loadedXML)
 
         Exit Sub
 LOADERR:
-        MsgBox("Unable to Connect OBVOBEX Server." & Chr(13) & Chr(10) & "Please check your internet connection and try again.", MsgBoxStyle.Critical, "Internet Connection Error")
+        MsgBox("Unable to Connect OBVOBEX Server." & vbCrLf & "Please check your internet connection and try again.", MsgBoxStyle.Critical, "Internet Connection Error")
         End
     End Sub
 
     Private Sub getTextData()
         Dim xmlDoc As New MSXML2.DOMDocument
-        Dim myXML As New MSXML2.XMLHTTP
+        Dim xmlHTTP As New MSXML2.XMLHTTP
         Dim loadedXML As MSXML2.DOMDocument
 
         On Error GoTo LOADERR
         Me.Show()
         Me.Refresh()
-        myXML.open("GET", webXML_Path & "send_PD_text_data.asp?project_id=" & projectID, False)
-        myXML.send(xmlDoc.xml)
+        xmlHTTP.open("GET", webXML_Path & "send_PD_text_data.asp?project_id=" & projectID, False)
+        xmlHTTP.send(xmlDoc.xml)
 
         loadedXML = New MSXML2.DOMDocument
-        loadedXML.load(myXML.responseStream)
+        loadedXML.load(xmlHTTP.responseStream)
         rstText.Open(loadedXML)
 
         Exit Sub
 LOADERR:
-        MsgBox("Unable to Connect OBVOBEX Server." & Chr(13) & Chr(10) & "Please check your internet connection and try again.", MsgBoxStyle.Critical, "Internet Connection Error")
+        MsgBox("Unable to Connect OBVOBEX Server." & vbCrLf & "Please check your internet connection and try again.", MsgBoxStyle.Critical, "Internet Connection Error")
         End
     End Sub
 
@@ -288,7 +288,7 @@ LOADERR:
 
     Private Sub drawTimeBar()
         Dim projectFinishDay, projectStartDay As Date
-        Dim deltaDays, i, thisYear As Integer
+        Dim timeBarWidth, i, thisYear As Integer
         ' Index 0 is never filled, so month numbers 1 to 12 index the names directly.
         Dim theMonths(12) As String
         Dim h As Integer = 10
@@ -321,8 +321,8 @@ LOADERR:
         ' year the last term is −12 months, so months 3 to 8 give 10w + 8w − 12w = 6w.
         deltaBefore = (13 - projectStartDay.Month) * w
         deltaAfter = projectFinishDay.Month * w
-        deltaDays = deltaBefore + deltaAfter + ((projectFinishDay.Year - projectStartDay.Year - 1) * deltaYearLength)
-        activityG.DrawRectangle(Pens.Black, New Rectangle(1000, 0, deltaDays - 1, h - 1))
+        timeBarWidth = deltaBefore + deltaAfter + ((projectFinishDay.Year - projectStartDay.Year - 1) * deltaYearLength)
+        activityG.DrawRectangle(Pens.Black, New Rectangle(1000, 0, timeBarWidth - 1, h - 1))
 
         Dim posX As Integer
 
@@ -391,8 +391,8 @@ LOADERR:
     Private Sub findClicked()
         Dim thisX1, thisY1, thisX2, thisY2 As Double
         Dim clickedRecordset As ADODB.Recordset
-        Dim tempDistance, minimumDistance As Double
-        Dim nominatedX1, nominatedY1, nominatedX2, nominatedY2, isOK, approachingX, approachingY As Double
+        Dim lengthSquared, minimumDistance As Double
+        Dim nominatedX1, nominatedY1, nominatedX2, nominatedY2, fractionAlong, approachingX, approachingY As Double
 
         ' tempHold keeps clearing the flash option from also triggering a redraw.
         tempHold = True
@@ -418,16 +418,16 @@ LOADERR:
             thisX2 = myLines.Fields("x2").Value
             thisY2 = myLines.Fields("y2").Value
 
-            tempDistance = thisX1 - thisX2
-            tempDistance = tempDistance * tempDistance + (thisY1 - thisY2) * (thisY1 - thisY2)
+            lengthSquared = thisX1 - thisX2
+            lengthSquared = lengthSquared * lengthSquared + (thisY1 - thisY2) * (thisY1 - thisY2)
 
-            ' Projects the click onto the line. isOK is the fraction along the segment from point
-            ' 1 to point 2. A zero-length segment gives NaN, which fails the distance test below,
-            ' so it is never picked.
-            isOK = ((newCx - thisX1) * (thisX2 - thisX1) + (newCy - thisY1) * (thisY2 - thisY1)) / tempDistance
+            ' Projects the click onto the line: fractionAlong runs from 0 at point 1 to 1 at point 2.
+            ' A zero-length segment gives NaN, which fails the distance test below, so it is never
+            ' picked.
+            fractionAlong = ((newCx - thisX1) * (thisX2 - thisX1) + (newCy - thisY1) * (thisY2 - thisY1)) / lengthSquared
 
-            approachingX = thisX1 + isOK * (thisX2 - thisX1)
-            approachingY = thisY1 + isOK * (thisY2 - thisY1)
+            approachingX = thisX1 + fractionAlong * (thisX2 - thisX1)
+            approachingY = thisY1 + fractionAlong * (thisY2 - thisY1)
 
             If minimumDistance > Math.Sqrt((approachingX - newCx) * (approachingX - newCx) + _
                 (approachingY - newCy) * (approachingY - newCy)) Then
@@ -666,9 +666,6 @@ LOADERR:
         ' ends the band.
         _bRubberBandingOn = Not _bRubberBandingOn
         If _bRubberBandingOn = True Then
-            If _pClickStart = Nothing Then
-                _pClickStart = Nothing
-            End If
             _pClickStart.X = e.X
             _pClickStart.Y = e.Y
 
@@ -690,9 +687,6 @@ LOADERR:
 
 
         If _bRubberBandingOn Then
-            If _pNow = Nothing Then
-                _pNow = Nothing
-            End If
             _pNow.X = e.X
             _pNow.Y = e.Y
 

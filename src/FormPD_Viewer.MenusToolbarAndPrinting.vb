@@ -37,9 +37,6 @@ Partial Public Class FormPD_Viewer
         _bRubberBandingOn = Not _bRubberBandingOn
         '
         If Not _bRubberBandingOn Then
-            If _pClickStop = Nothing Then
-                _pClickStop = Nothing
-            End If
             _pClickStop.X = e.X
             _pClickStop.Y = e.Y
             Invalidate()
@@ -94,28 +91,15 @@ Partial Public Class FormPD_Viewer
         Dim myRect As New Rectangle()   ' Selected Rectangle
         Dim myPen As New Pen(Color.White, 1) ' Color
         '
-        Dim myX As Integer
-        Dim myY As Integer
-
-        Dim myW As Integer
-        Dim myH As Integer
-        '
-        myX = _pClickStart.x
-        myY = _pClickStart.y
-        '
-        myRect.X = myX
-        myRect.Y = myY
+        myRect.X = _pClickStart.X
+        myRect.Y = _pClickStart.Y
         '
         If _bRubberBandingOn Then
-            myW = _pNow.X - _pClickStart.X
-            myH = _pNow.Y - _pClickStart.Y
-            myRect.Width = myW
-            myRect.Height = myH
+            myRect.Width = _pNow.X - _pClickStart.X
+            myRect.Height = _pNow.Y - _pClickStart.Y
         Else
-            myW = _pClickStop.X - _pClickStart.X
-            myH = _pClickStop.Y - _pClickStart.Y
-            myRect.Width = myW
-            myRect.Height = myH
+            myRect.Width = _pClickStop.X - _pClickStart.X
+            myRect.Height = _pClickStop.Y - _pClickStart.Y
         End If
         myPen.DashStyle = Drawing2D.DashStyle.Dash
         e.Graphics.DrawRectangle(myPen, myRect)
@@ -338,18 +322,14 @@ Partial Public Class FormPD_Viewer
     ''' </summary>
     Private Sub changeProgressingColor()
         ' shows the dialog to pick up a new colour for Progressing Activities
-        Dim myColor As Color
-        myColor = progressingColor
-        '
-        Dim firstColor As New ColorDialog()
-        firstColor.Color = myColor
+        Dim colorPicker As New ColorDialog()
+        colorPicker.Color = progressingColor
         '   
         ' Update the text box color if the user clicks OK 
-        If firstColor.ShowDialog() = DialogResult.OK Then
-            myColor = firstColor.Color
-            ColorProgressing.BackColor = myColor
-            ColorProgressing.ForeColor = myColor
-            progressingColor = myColor
+        If colorPicker.ShowDialog() = DialogResult.OK Then
+            progressingColor = colorPicker.Color
+            ColorProgressing.BackColor = progressingColor
+            ColorProgressing.ForeColor = progressingColor
             applyResize()
         End If
     End Sub
@@ -361,18 +341,14 @@ Partial Public Class FormPD_Viewer
     End Sub
     Private Sub changePendingColor()
         ' shows the dialog to pick up a new color for Pending Activities
-        Dim myColor As Color
-        myColor = pendingColor
-        '
-        Dim firstColor As New ColorDialog()
-        firstColor.Color = myColor
+        Dim colorPicker As New ColorDialog()
+        colorPicker.Color = pendingColor
         '   
         ' Update the text box color if the user clicks OK 
-        If firstColor.ShowDialog() = DialogResult.OK Then
-            myColor = firstColor.Color
-            ColorPending.BackColor = myColor
-            ColorPending.ForeColor = myColor
-            pendingColor = myColor
+        If colorPicker.ShowDialog() = DialogResult.OK Then
+            pendingColor = colorPicker.Color
+            ColorPending.BackColor = pendingColor
+            ColorPending.ForeColor = pendingColor
             applyResize()
         End If
     End Sub
@@ -383,18 +359,14 @@ Partial Public Class FormPD_Viewer
 
     Private Sub changeCompletedColor()
         ' shows the dialog to pick a new color for Completed Activities
-        Dim myColor As Color
-        myColor = completedColor
-        '
-        Dim firstColor As New ColorDialog()
-        firstColor.Color = myColor
+        Dim colorPicker As New ColorDialog()
+        colorPicker.Color = completedColor
         '   
         ' Update the text box color if the user clicks OK 
-        If firstColor.ShowDialog() = DialogResult.OK Then
-            myColor = firstColor.Color
-            ColorCompleted.BackColor = myColor
-            ColorCompleted.ForeColor = myColor
-            completedColor = myColor
+        If colorPicker.ShowDialog() = DialogResult.OK Then
+            completedColor = colorPicker.Color
+            ColorCompleted.BackColor = completedColor
+            ColorCompleted.ForeColor = completedColor
             applyResize()
         End If
     End Sub
@@ -408,18 +380,14 @@ Partial Public Class FormPD_Viewer
     End Sub
     Private Sub changeDelayedColor()
         ' shows the dialog to pick a new color for Delayed Activities
-        Dim myColor As Color
-        myColor = delayedColor
-        '
-        Dim firstColor As New ColorDialog()
-        firstColor.Color = myColor
+        Dim colorPicker As New ColorDialog()
+        colorPicker.Color = delayedColor
         '   
         ' Update the text box color if the user clicks OK 
-        If firstColor.ShowDialog() = DialogResult.OK Then
-            myColor = firstColor.Color
-            ColorDelayed.BackColor = myColor
-            ColorDelayed.ForeColor = myColor
-            delayedColor = myColor
+        If colorPicker.ShowDialog() = DialogResult.OK Then
+            delayedColor = colorPicker.Color
+            ColorDelayed.BackColor = delayedColor
+            ColorDelayed.ForeColor = delayedColor
             applyResize()
         End If
     End Sub
@@ -437,18 +405,14 @@ Partial Public Class FormPD_Viewer
     End Sub
 
     Private Sub changeBackgroundColor()
-        Dim myColor As Color
-        myColor = backgroundColor
-        '
-        Dim firstColor As New ColorDialog()
-        firstColor.Color = myColor
+        Dim colorPicker As New ColorDialog()
+        colorPicker.Color = backgroundColor
         '   
         ' Update the text box color if the user clicks OK 
-        If firstColor.ShowDialog() = DialogResult.OK Then
-            myColor = firstColor.Color
-            ColorBackground.BackColor = myColor
-            ColorBackground.ForeColor = myColor
-            backgroundColor = myColor
+        If colorPicker.ShowDialog() = DialogResult.OK Then
+            backgroundColor = colorPicker.Color
+            ColorBackground.BackColor = backgroundColor
+            ColorBackground.ForeColor = backgroundColor
             applyResize()
         End If
     End Sub
@@ -459,18 +423,14 @@ Partial Public Class FormPD_Viewer
 
     Private Sub changeSiteColor()
         ' shows the dialog to pick a new color for the Site Boundary
-        Dim myColor As Color
-        myColor = siteColor
-        '
-        Dim firstColor As New ColorDialog()
-        firstColor.Color = myColor
+        Dim colorPicker As New ColorDialog()
+        colorPicker.Color = siteColor
         '   
         ' Update the text box color if the user clicks OK 
-        If firstColor.ShowDialog() = DialogResult.OK Then
-            myColor = firstColor.Color
-            ColorSite.BackColor = myColor
-            ColorSite.ForeColor = myColor
-            siteColor = myColor
+        If colorPicker.ShowDialog() = DialogResult.OK Then
+            siteColor = colorPicker.Color
+            ColorSite.BackColor = siteColor
+            ColorSite.ForeColor = siteColor
             applyResize()
         End If
     End Sub
@@ -481,18 +441,14 @@ Partial Public Class FormPD_Viewer
 
     Private Sub changeZonesColor()
         ' Show the dialog to pick a new color for the Zones
-        Dim myColor As Color
-        myColor = zonesColor
-        '
-        Dim firstColor As New ColorDialog()
-        firstColor.Color = myColor
+        Dim colorPicker As New ColorDialog()
+        colorPicker.Color = zonesColor
         '   
         ' Update the text box color if the user clicks OK 
-        If firstColor.ShowDialog() = DialogResult.OK Then
-            myColor = firstColor.Color
-            ColorZones.BackColor = myColor
-            ColorZones.ForeColor = myColor
-            zonesColor = myColor
+        If colorPicker.ShowDialog() = DialogResult.OK Then
+            zonesColor = colorPicker.Color
+            ColorZones.BackColor = zonesColor
+            ColorZones.ForeColor = zonesColor
             applyResize()
         End If
     End Sub
@@ -780,7 +736,7 @@ Partial Public Class FormPD_Viewer
 
         myG = e.Graphics
         ' The page gets a scaled copy; outputImage stays whole for the next page or print.
-        Dim pageImage As Bitmap = resizeThisImage(CType(outputImage, Bitmap), CInt(theWidth * AspectRatio) - 2, CInt(theHeight * AspectRatio) - 2)
+        Dim pageImage As Bitmap = resizeThisImage(outputImage, CInt(theWidth * AspectRatio) - 2, CInt(theHeight * AspectRatio) - 2)
         myG.DrawImage(pageImage, PrintDocument1.DefaultPageSettings.Margins.Left, PrintDocument1.DefaultPageSettings.Margins.Top)
         pageImage.Dispose()
     End Sub

@@ -16,12 +16,12 @@ Partial Public Class FormPD_Viewer
         Dim startAngle As Double
         Dim radius As Double
 
-        Dim blackPen As New Pen(Me.siteColor, 1)
-        Dim blackBrush As New SolidBrush(Me.siteColor)
+        Dim sitePen As New Pen(Me.siteColor, 1)
+        Dim siteBrush As New SolidBrush(Me.siteColor)
 
         Dim theString As String
         Dim fontSize As Single
-        Dim texto_rotation As Single
+        Dim textRotation As Single
 
         '***** LINE
         rsLines = rstLines.Clone(ADODB.LockTypeEnum.adLockUnspecified)
@@ -38,9 +38,9 @@ Partial Public Class FormPD_Viewer
             y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y1").Value - limitYmin)) + Me.originYoffset
             y2 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y2").Value - limitYmin)) + Me.originYoffset
 
-            Me.thisG.DrawLine(blackPen, x1, y1, x2, y2)
+            Me.thisG.DrawLine(sitePen, x1, y1, x2, y2)
             ' Both surfaces get every stroke so they stay identical.
-            Me.thisG0.DrawLine(blackPen, x1, y1, x2, y2)
+            Me.thisG0.DrawLine(sitePen, x1, y1, x2, y2)
             rsLines.MoveNext()
 
         End While
@@ -71,8 +71,8 @@ Partial Public Class FormPD_Viewer
                 startAngle = startAngle + 360 - endAngle
             End If
 
-            Me.thisG.DrawArc(blackPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
-            Me.thisG0.DrawArc(blackPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+            Me.thisG.DrawArc(sitePen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+            Me.thisG0.DrawArc(sitePen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
 
             rsArcs.MoveNext()
 
@@ -85,19 +85,19 @@ Partial Public Class FormPD_Viewer
         While Not rsText.EOF
 
             x1 = Me.originXoffset + Me.XScale * (rsText.Fields("x").Value - limitXmin)
-            texto_rotation = CSng(rsText.Fields("rotation").Value())
-            fontSize = CSng(rsText.Fields("ht").Value())
+            textRotation = rsText.Fields("rotation").Value()
+            fontSize = rsText.Fields("ht").Value()
             ' Adding the text height moves the drawn top edge one height above y, because
             ' DrawString positions from the top-left.
             y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsText.Fields("y").Value - limitYmin + fontSize)) + Me.originYoffset
-            theString = CStr(rsText.Fields("content").Value())
+            theString = rsText.Fields("content").Value()
 
             ' The height is scaled like the geometry and rounded to whole pixels.
             If Me.the_Font IsNot Nothing Then Me.the_Font.Dispose()
             Me.the_Font = New Font("Times New Roman", Math.Max(1, CInt(fontSize * Me.XScale)), FontStyle.Regular, GraphicsUnit.Pixel)
 
-            Me.thisG.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
-            Me.thisG0.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
+            Me.thisG.DrawString(theString, Me.the_Font, siteBrush, x1, y1, string_format)
+            Me.thisG0.DrawString(theString, Me.the_Font, siteBrush, x1, y1, string_format)
 
             rsText.MoveNext()
 
@@ -105,8 +105,8 @@ Partial Public Class FormPD_Viewer
 
         ' Assigned only after all three passes have drawn.
         Me.PB.Image = thisBitmap
-        blackPen.Dispose()
-        blackBrush.Dispose()
+        sitePen.Dispose()
+        siteBrush.Dispose()
 
     End Sub
 
@@ -121,12 +121,12 @@ Partial Public Class FormPD_Viewer
         Dim rsText As New ADODB.Recordset()
         Dim radius, startAngle, endAngle As Double
 
-        Dim blackPen As New Pen(Me.zonesColor, 1)
-        Dim blackBrush As New SolidBrush(Me.zonesColor)
+        Dim zonesPen As New Pen(Me.zonesColor, 1)
+        Dim zonesBrush As New SolidBrush(Me.zonesColor)
 
         Dim theString As String
         Dim fontSize As Single
-        Dim texto_rotation As Single
+        Dim textRotation As Single
 
         '***** LINE
         rsLines = rstLines.Clone(ADODB.LockTypeEnum.adLockUnspecified)
@@ -140,8 +140,8 @@ Partial Public Class FormPD_Viewer
             y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y1").Value - limitYmin)) + Me.originYoffset
             y2 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsLines.Fields("y2").Value - limitYmin)) + Me.originYoffset
 
-            Me.thisG.DrawLine(blackPen, x1, y1, x2, y2)
-            Me.thisG0.DrawLine(blackPen, x1, y1, x2, y2)
+            Me.thisG.DrawLine(zonesPen, x1, y1, x2, y2)
+            Me.thisG0.DrawLine(zonesPen, x1, y1, x2, y2)
             rsLines.MoveNext()
 
         End While
@@ -168,8 +168,8 @@ Partial Public Class FormPD_Viewer
                 startAngle = startAngle + 360 - endAngle
             End If
 
-            Me.thisG.DrawArc(blackPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
-            Me.thisG0.DrawArc(blackPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+            Me.thisG.DrawArc(zonesPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
+            Me.thisG0.DrawArc(zonesPen, CInt(x1 - radius), CInt(y1 - radius), CInt(radius * 2), CInt(radius * 2), CInt(endAngle), CInt(startAngle))
 
             rsArcs.MoveNext()
 
@@ -182,7 +182,7 @@ Partial Public Class FormPD_Viewer
         While Not rsText.EOF
 
             x1 = Me.originXoffset + Me.XScale * (rsText.Fields("x").Value - limitXmin)
-            texto_rotation = rsText.Fields("rotation").Value()
+            textRotation = rsText.Fields("rotation").Value()
             fontSize = rsText.Fields("ht").Value()
             y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsText.Fields("y").Value - limitYmin + fontSize)) + Me.originYoffset
             theString = rsText.Fields("content").Value()
@@ -190,16 +190,16 @@ Partial Public Class FormPD_Viewer
             If Me.the_Font IsNot Nothing Then Me.the_Font.Dispose()
             Me.the_Font = New Font("Times New Roman", Math.Max(1, CInt(fontSize * Me.XScale)), FontStyle.Regular, GraphicsUnit.Pixel)
 
-            Me.thisG.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
-            Me.thisG0.DrawString(theString, Me.the_Font, blackBrush, x1, y1, string_format)
+            Me.thisG.DrawString(theString, Me.the_Font, zonesBrush, x1, y1, string_format)
+            Me.thisG0.DrawString(theString, Me.the_Font, zonesBrush, x1, y1, string_format)
 
             rsText.MoveNext()
 
         End While
 
         Me.PB.Image = thisBitmap
-        blackPen.Dispose()
-        blackBrush.Dispose()
+        zonesPen.Dispose()
+        zonesBrush.Dispose()
 
     End Sub
 
@@ -365,9 +365,9 @@ Partial Public Class FormPD_Viewer
                 rsText.Filter = Me.thisFilter
                 While Not rsText.EOF
                     x1 = Me.originXoffset + Me.XScale * (rsText.Fields("x").Value - limitXmin)
-                    fontSize = CSng(rsText.Fields("ht").Value())
+                    fontSize = rsText.Fields("ht").Value()
                     y1 = CInt((limitYmax - limitYmin) * Me.XScale - Me.XScale * (rsText.Fields("y").Value - limitYmin + fontSize)) + Me.originYoffset
-                    theString = CStr(rsText.Fields("content").Value())
+                    theString = rsText.Fields("content").Value()
                     If Me.the_Font IsNot Nothing Then Me.the_Font.Dispose()
                     Me.the_Font = New Font("Times New Roman", Math.Max(1, CInt(fontSize * Me.XScale)), FontStyle.Regular, GraphicsUnit.Pixel)
                     Me.thisG.DrawString(theString, Me.the_Font, thisBrush, x1, y1, string_format)
@@ -383,7 +383,7 @@ Partial Public Class FormPD_Viewer
                 Else
                     plannedPct = (currentDate - plannedStart).TotalDays / (plannedFinish - plannedStart).TotalDays * 100
                 End If
-                drawthisActivity(thisID, CStr(rsActs.Fields("activity_description").Value), pct, plannedPct, plannedStart, plannedFinish)
+                drawthisActivity(thisID, rsActs.Fields("activity_description").Value, pct, plannedPct, plannedStart, plannedFinish)
                 thisPen.Dispose()
                 thisBrush.Dispose()
             End If
