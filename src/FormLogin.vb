@@ -1,7 +1,7 @@
 Public Class FormLogin
 
     Dim usersdata As Object
-    Dim rst4 As New ADODB.Recordset
+    Dim rstUsers As New ADODB.Recordset
     Dim userscount As Integer
     Dim loginCount As Integer
     Private Sub ButtonLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLogin.Click
@@ -12,7 +12,7 @@ Public Class FormLogin
         'Verify Customer against record in database
         Try
             strsql = "User_email= '" & Replace(TextBoxEmail.Text, "'", "''") & "' AND " & "Password= '" & Replace(TextBoxPassword.Text, "'", "''") & "'"
-            rst4.Filter = strsql
+            rstUsers.Filter = strsql
         Catch ex As Exception
             'an unfiltered record set would log in its first user, whatever the error's wording
             MsgBox("User Name and Password are not valid. Please try again")
@@ -21,13 +21,13 @@ Public Class FormLogin
         End Try
 
         Try
-            userid = rst4.Fields("user_id").Value
-            userFullName = rst4.Fields("user_full_name").Value
-            userEmail = rst4.Fields("user_email").Value
-            loginCount = rst4.Fields("login_count_obvobex").Value
+            userid = rstUsers.Fields("user_id").Value
+            userFullName = rstUsers.Fields("user_full_name").Value
+            userEmail = rstUsers.Fields("user_email").Value
+            loginCount = rstUsers.Fields("login_count_obvobex").Value
         Catch ex As Exception
             'no record matched, whatever the error's wording
-            If rst4.EOF Then
+            If rstUsers.EOF Then
                 MsgBox("User Name and Password are not valid. Please try again")
                 Exit Sub
             End If
@@ -63,8 +63,7 @@ Public Class FormLogin
         getUsersData()
     End Sub
     Private Sub getUsersData()
-        Dim rst3 As New ADODB.Recordset
-        Dim strXML As New MSXML2.DOMDocument
+        Dim data As New MSXML2.DOMDocument
         Dim xmlDoc As MSXML2.DOMDocument
         Dim objHTTP As New MSXML2.XMLHTTP
 
@@ -72,12 +71,12 @@ Public Class FormLogin
         Me.Show()
         Me.Refresh()
         objHTTP.open("GET", webXML_Path & "send_users_data.asp", False)
-        objHTTP.send(strXML.xml)
+        objHTTP.send(data.xml)
         xmlDoc = New MSXML2.DOMDocument
         xmlDoc.load(objHTTP.responseStream)
-        rst4.Open(xmlDoc)
-        usersdata = rst4.GetRows()
-        userscount = rst4.RecordCount
+        rstUsers.Open(xmlDoc)
+        usersdata = rstUsers.GetRows()
+        userscount = rstUsers.RecordCount
         Exit Sub
 noInternet:
         MsgBox("Unable to Connect OBVOBEX Server." & vbCrLf & "Please check your internet connection and try again.", vbCritical, "Internet Connection Error")

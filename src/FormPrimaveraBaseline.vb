@@ -253,11 +253,11 @@ open:
     End Sub
 
     Private Sub ButtonLoadP3baselineProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLoadP3baselineProject.Click
-        Dim actCodeItem
+        Dim percentComplete
         Dim actCodeval As String
         Dim actCodeStartValue As Integer
         Dim P3Activity, TargetToCompare
-        Dim pc As String
+        Dim activityID As String
         SplashWait.Show()
         SplashWait.Refresh()
 
@@ -282,9 +282,9 @@ open:
             actCodeval = "0"
         End If
         For i = 1 To numOfLayers
-            pc = CADLayer(i)
-            P3Activity = BL_Project.activities.item(pc)
-            TargetToCompare = TAR_Project.activities.item(pc)
+            activityID = CADLayer(i)
+            P3Activity = BL_Project.activities.item(activityID)
+            TargetToCompare = TAR_Project.activities.item(activityID)
             'an activity added since the target was saved compares with its own dates
             If TargetToCompare Is Nothing Then TargetToCompare = P3Activity
             If P3Activity Is Nothing Then
@@ -299,14 +299,14 @@ open:
                         End If
                     Next
                 End If
-                actCodeItem = P3Activity.percentcomplete
+                percentComplete = P3Activity.percentcomplete
 
-                If actCodeItem = 0 Then
-                    sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f) values('" & projectID & "','" & SqlText(pc) & "','" & P3Activity.percentcomplete & "','" & Replace(P3Activity.description, "'", "") & "','" & TargetToCompare.earlystart & "','" & TargetToCompare.earlyfinish & "','" & P3Activity.earlystart & "','" & P3Activity.earlyfinish & "')"
-                ElseIf actCodeItem = 100 Then
-                    sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,a_s,a_f,p_s,p_f) values('" & projectID & "','" & SqlText(pc) & "','" & P3Activity.percentcomplete & "','" & Replace(P3Activity.description, "'", "") & "','" & TargetToCompare.earlystart & "','" & TargetToCompare.earlyfinish & "','" & P3Activity.actualstart & "','" & P3Activity.actualfinish & "','" & P3Activity.earlystart & "','" & P3Activity.earlyfinish & "')"
+                If percentComplete = 0 Then
+                    sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f) values('" & projectID & "','" & SqlText(activityID) & "','" & P3Activity.percentcomplete & "','" & Replace(P3Activity.description, "'", "") & "','" & TargetToCompare.earlystart & "','" & TargetToCompare.earlyfinish & "','" & P3Activity.earlystart & "','" & P3Activity.earlyfinish & "')"
+                ElseIf percentComplete = 100 Then
+                    sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,a_s,a_f,p_s,p_f) values('" & projectID & "','" & SqlText(activityID) & "','" & P3Activity.percentcomplete & "','" & Replace(P3Activity.description, "'", "") & "','" & TargetToCompare.earlystart & "','" & TargetToCompare.earlyfinish & "','" & P3Activity.actualstart & "','" & P3Activity.actualfinish & "','" & P3Activity.earlystart & "','" & P3Activity.earlyfinish & "')"
                 Else
-                    sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,a_s,p_s,p_f) values('" & projectID & "','" & SqlText(pc) & "','" & P3Activity.percentcomplete & "','" & Replace(P3Activity.description, "'", "") & "','" & TargetToCompare.earlystart & "','" & TargetToCompare.earlyfinish & "','" & P3Activity.actualstart & "','" & P3Activity.earlystart & "','" & P3Activity.earlyfinish & "')"
+                    sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,a_s,p_s,p_f) values('" & projectID & "','" & SqlText(activityID) & "','" & P3Activity.percentcomplete & "','" & Replace(P3Activity.description, "'", "") & "','" & TargetToCompare.earlystart & "','" & TargetToCompare.earlyfinish & "','" & P3Activity.actualstart & "','" & P3Activity.earlystart & "','" & P3Activity.earlyfinish & "')"
                 End If
                 sqlQuery = Replace(sqlQuery, "&", "")
                 sqlQuery = Replace(sqlQuery, Chr(34), "")
@@ -363,12 +363,12 @@ open:
             For i = 1 To numOfLayers
                 'bring the value of w,s or z for this activity
                 Dim P6Query As String
-                Dim pc As String
-                pc = CADLayer(i)
-                P6Query = "select * from task where proj_id  = " & (P6ProjectIDs(ComboBoxP6Baseline.SelectedIndex)) & " and task_code=@task_code"
+                Dim activityID As String
+                activityID = CADLayer(i)
+                P6Query = "select * from task where proj_id  = " & P6ProjectIDs(ComboBoxP6Baseline.SelectedIndex) & " and task_code=@task_code"
                 comp.CommandText = P6Query
                 comp.Parameters.Clear()
-                comp.Parameters.AddWithValue("@task_code", If(pc, String.Empty))
+                comp.Parameters.AddWithValue("@task_code", If(activityID, String.Empty))
 
                 comp.Connection = conp
                 Dim drp6 As SqlClient.SqlDataReader
@@ -393,14 +393,14 @@ open:
                             Case 100
                                 act_start_date = drp6.Item("act_start_date")
                                 act_end_date = drp6.Item("act_end_date")
-                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f,a_s,a_f) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
+                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f,a_s,a_f) values('" & projectID & "','" & SqlText(activityID) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
                                 SqlDate(target_end_date) & "," & SqlDate(early_start_date) & "," & SqlDate(early_end_date) & "," & SqlDate(act_start_date) & "," & SqlDate(act_end_date) & ")"
                             Case Is > 0
                                 act_start_date = drp6.Item("act_start_date")
-                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f,a_s) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
+                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f,a_s) values('" & projectID & "','" & SqlText(activityID) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
                                 SqlDate(target_end_date) & "," & SqlDate(early_start_date) & "," & SqlDate(early_end_date) & "," & SqlDate(act_start_date) & ")"
                             Case 0
-                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f) values('" & projectID & "','" & SqlText(pc) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
+                                sqlQuery = "insert into OBVOBEX_layers (project_id,activity_id,pct,activity_description,e_s,e_f,p_s,p_f) values('" & projectID & "','" & SqlText(activityID) & "','" & CStr(actual_percentage) & "','" & Replace(task_name, "'", "") & "'," & SqlDate(target_start_date) & "," & _
                                 SqlDate(target_end_date) & "," & SqlDate(early_start_date) & "," & SqlDate(early_end_date) & ")"
                         End Select
 

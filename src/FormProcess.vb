@@ -40,27 +40,27 @@ Public Class FormProcess
   End Sub
 
   Public Sub readLayersData()
-    Dim RemoteRecord As New ADODB.Recordset
-    Dim xmlTemp As New MSXML2.DOMDocument
-    Dim xmlTemp2 As MSXML2.DOMDocument
-    Dim xObj As New MSXML2.XMLHTTP
+    Dim rstResults As New ADODB.Recordset
+    Dim data As New MSXML2.DOMDocument
+    Dim xmlDoc As MSXML2.DOMDocument
+    Dim xmlHTTP As New MSXML2.XMLHTTP
     Dim urlLayerData As String
 
     urlLayerData = "http://www.drawing-portal.example/xml/obvobex/send_layer_data.asp?" & "project_id=" & projectID 'initial Layer Data
 
-    xObj.open("GET", urlLayerData, False)
-    xObj.send((xmlTemp.xml))
+    xmlHTTP.open("GET", urlLayerData, False)
+    xmlHTTP.send(data.xml)
 
-    xmlTemp2 = New MSXML2.DOMDocumentClass
-    xmlTemp2.load(xObj.responseStream)
-    RemoteRecord = New ADODB.Recordset
-    RemoteRecord.Open(xmlTemp2)
+    xmlDoc = New MSXML2.DOMDocumentClass
+    xmlDoc.load(xmlHTTP.responseStream)
+    rstResults = New ADODB.Recordset
+    rstResults.Open(xmlDoc)
 
     numOfRemoteLayers = 0
-    layersData = RemoteRecord.Clone(LockTypeEnum.adLockUnspecified)
+    layersData = rstResults.Clone(LockTypeEnum.adLockUnspecified)
     'check if record is empty
-    If RemoteRecord.RecordCount > 0 Then
-      numOfRemoteLayers = RemoteRecord.RecordCount
+    If rstResults.RecordCount > 0 Then
+      numOfRemoteLayers = rstResults.RecordCount
     End If
   End Sub
 
@@ -236,14 +236,14 @@ Public Class FormProcess
   End Sub
 
   Public Sub endXML1()
-    Dim xmlTemp As New MSXML2.DOMDocument
-    Dim xObj As New MSXML2.XMLHTTP
+    Dim Doc As New MSXML2.DOMDocument
+    Dim xmlHTTP As New MSXML2.XMLHTTP
     XMLfileString += vbNewLine & "</rs:data>"
     XMLfileString += vbNewLine & "</xml>"
 
-    xmlTemp.loadXML(XMLfileString)
-    xObj.open("POST", "http://www.drawing-portal.example/xml/OBVOBEX/upload.asp", False)
-    xObj.send((xmlTemp))
+    Doc.loadXML(XMLfileString)
+    xmlHTTP.open("POST", "http://www.drawing-portal.example/xml/OBVOBEX/upload.asp", False)
+    xmlHTTP.send(Doc)
   End Sub
 
   Private Sub FormProcess_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -200,10 +200,10 @@ Public Class FormProjects
 
     Private Sub updateColoursOnLayers()
 
-        Dim myColor As Single
+        Dim percentComplete As Single
         Dim SL, FL As Date
         Dim d1, d2 As TimeSpan
-        Dim v As Single
+        Dim plannedPercent As Single
         Dim layerItem As Object
 
 
@@ -325,21 +325,21 @@ Public Class FormProjects
 
         For thisAct = 1 To numOfRemoteLayers
 
-            myColor = LayersData(1, thisAct - 1)
+            percentComplete = LayersData(1, thisAct - 1)
 
             SL = LayersData(3, thisAct - 1)
             FL = LayersData(4, thisAct - 1)
 
             If FL <= ProjectDataDate Then
-                v = 100
+                plannedPercent = 100
             ElseIf SL > ProjectDataDate Then
-                v = 0
+                plannedPercent = 0
             Else
                 d1 = ProjectDataDate - SL
                 d2 = FL - SL
-                v = (d1.Days / d2.Days) * 100
-                If v > 100 Then v = 100
-                If v < 0 Then v = 0
+                plannedPercent = (d1.Days / d2.Days) * 100
+                If plannedPercent > 100 Then plannedPercent = 100
+                If plannedPercent < 0 Then plannedPercent = 0
             End If
 
             thisY = thisY - 2 * textSpacing
@@ -370,29 +370,29 @@ Public Class FormProjects
             y1 = thisY + textSpacing / 2
             y2 = thisY + textSpacing
 
-            If myColor > 0 Then
+            If percentComplete > 0 Then
                 acadDoc.SendCommand("-color" & vbCr & "5" & vbCr)
-                acadDoc.SendCommand("solid" & vbCr & x1 & "," & y1 & vbCr & x1 & "," & y2 & vbCr & x1 + myColor * (x2 - x1) / 100 & "," & y1 & vbCr & x1 + myColor * (x2 - x1) / 100 & "," & y2 & vbCr & vbCr)
+                acadDoc.SendCommand("solid" & vbCr & x1 & "," & y1 & vbCr & x1 & "," & y2 & vbCr & x1 + percentComplete * (x2 - x1) / 100 & "," & y1 & vbCr & x1 + percentComplete * (x2 - x1) / 100 & "," & y2 & vbCr & vbCr)
                 acadDoc.SendCommand("-color" & vbCr & "7" & vbCr)
             End If
             acadDoc.SendCommand("rectang" & vbCr & x1 & "," & y1 & vbCr & x2 & "," & y2 & vbCr)
 
             TEXTinPoint(0) = x2 + textSpacing / 3
             TEXTinPoint(1) = y2 - textSpacing / 2
-            textTEXT = Mid(myColor, 1, 4) & "%"
+            textTEXT = Mid(percentComplete, 1, 4) & "%"
             TEXTheight = textSpacing / 3
             DrawText()
 
             TEXTinPoint(1) = y2 - textSpacing
-            textTEXT = Mid(v, 1, 4) & "%"
+            textTEXT = Mid(plannedPercent, 1, 4) & "%"
             TEXTheight = textSpacing / 3
             DrawText()
 
             y2 = thisY
 
-            If v > 0 Then
+            If plannedPercent > 0 Then
                 acadDoc.SendCommand("-color" & vbCr & "2" & vbCr)
-                acadDoc.SendCommand("solid" & vbCr & x1 & "," & y1 & vbCr & x1 & "," & y2 & vbCr & x1 + v * (x2 - x1) / 100 & "," & y1 & vbCr & x1 + v * (x2 - x1) / 100 & "," & y2 & vbCr & vbCr)
+                acadDoc.SendCommand("solid" & vbCr & x1 & "," & y1 & vbCr & x1 & "," & y2 & vbCr & x1 + plannedPercent * (x2 - x1) / 100 & "," & y1 & vbCr & x1 + plannedPercent * (x2 - x1) / 100 & "," & y2 & vbCr & vbCr)
                 acadDoc.SendCommand("-color" & vbCr & "7" & vbCr)
             End If
 
@@ -487,7 +487,6 @@ Public Class FormProjects
 
     Sub readconfig()
 
-        Dim rs As New ADODB.Recordset
         Dim xmldoc As New MSXML2.DOMDocument
         Dim XmlHttpRequest As New MSXML2.XMLHTTP
 

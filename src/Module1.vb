@@ -84,7 +84,6 @@ Module Module1
 
     Public Sub readMonitorProjects()
 
-        Dim rstResults1 As New ADODB.Recordset
         Dim rstResults As ADODB.Recordset
 
         Dim data As New MSXML2.DOMDocument
@@ -108,7 +107,6 @@ Module Module1
     End Sub
 
     Public Sub readProjects()
-        Dim rstResults1 As New ADODB.Recordset
         Dim rstResults As ADODB.Recordset
 
         Dim data As New MSXML2.DOMDocument
@@ -132,7 +130,6 @@ Module Module1
     End Sub
 
     Public Sub readALLProjects()
-        Dim rstResults1 As New ADODB.Recordset
         Dim rstResults As ADODB.Recordset
 
         Dim data As New MSXML2.DOMDocument
@@ -155,7 +152,6 @@ Module Module1
     End Sub
 
     Public Sub readLayersData()
-        Dim rstResults1 As New ADODB.Recordset
         Dim rstResults As ADODB.Recordset
 
         Dim data As New MSXML2.DOMDocument
