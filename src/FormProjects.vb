@@ -192,9 +192,7 @@ Public Class FormProjects
 
     Private Sub DrawText()
 
-        Dim objText As Object
-
-        objText = acadDoc.modelspace.addtext(textTEXT, TEXTinPoint, TEXTheight)
+        acadDoc.modelspace.addtext(textTEXT, TEXTinPoint, TEXTheight)
 
     End Sub
 
