@@ -1,5 +1,4 @@
 Partial Public Class FormPD_Viewer
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Rebuilds the whole view: lays out PB around the visible side and settings panels, then

@@ -1,7 +1,6 @@
 Imports System.Drawing.Drawing2D
 Imports System.Math
 Partial Public Class FormPD_Viewer
-    Inherits System.Windows.Forms.Form
 
     Private Sub highlightCurrentActivity()
 

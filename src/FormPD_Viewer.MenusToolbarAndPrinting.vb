@@ -1,5 +1,4 @@
 Partial Public Class FormPD_Viewer
-    Inherits System.Windows.Forms.Form
 
     '
     '

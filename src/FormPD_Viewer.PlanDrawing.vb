@@ -2,7 +2,6 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 
 Partial Public Class FormPD_Viewer
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Draws every BACKGROUND line, arc and text record in the site colour, then shows the bitmap.
