@@ -700,42 +700,42 @@ Partial Public Class FormPD_Viewer
     End Sub
     ''' <summary>
     ''' Scales the saved view to fit inside the paper margins. The printer Graphics works in
-    ''' hundredths of an inch by default, the same unit as the page settings. Here pageHeight always
-    ''' holds the horizontal printable span and is matched against the image width, while pageWidth
-    ''' holds the vertical span. In landscape the long paper edge runs across the page, so the roles
-    ''' of PaperSize.Width and Height swap.
+    ''' hundredths of an inch by default, the same unit as the page settings. pageWidth is the
+    ''' printable span across the page, matched against the image width, and pageHeight the span
+    ''' down it. In landscape the long paper edge runs across the page, so the roles of
+    ''' PaperSize.Width and Height swap.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim myG As Graphics
 
         Dim theWidth As Double
         Dim theHeight As Double
-        Dim AspectRatio As Double
-        Dim pageHeight As Double
+        Dim pageScale As Double
         Dim pageWidth As Double
+        Dim pageHeight As Double
 
         If PrintDocument1.DefaultPageSettings.Landscape = True Then
-            pageHeight = PrintDocument1.DefaultPageSettings.PaperSize.Height - PrintDocument1.DefaultPageSettings.Margins.Left - PrintDocument1.DefaultPageSettings.Margins.Right
-            pageWidth = PrintDocument1.DefaultPageSettings.PaperSize.Width - PrintDocument1.DefaultPageSettings.Margins.Top - PrintDocument1.DefaultPageSettings.Margins.Bottom
+            pageWidth = PrintDocument1.DefaultPageSettings.PaperSize.Height - PrintDocument1.DefaultPageSettings.Margins.Left - PrintDocument1.DefaultPageSettings.Margins.Right
+            pageHeight = PrintDocument1.DefaultPageSettings.PaperSize.Width - PrintDocument1.DefaultPageSettings.Margins.Top - PrintDocument1.DefaultPageSettings.Margins.Bottom
         Else
-            pageHeight = PrintDocument1.DefaultPageSettings.PaperSize.Width - PrintDocument1.DefaultPageSettings.Margins.Left - PrintDocument1.DefaultPageSettings.Margins.Right
-            pageWidth = PrintDocument1.DefaultPageSettings.PaperSize.Height - PrintDocument1.DefaultPageSettings.Margins.Top - PrintDocument1.DefaultPageSettings.Margins.Bottom
+            pageWidth = PrintDocument1.DefaultPageSettings.PaperSize.Width - PrintDocument1.DefaultPageSettings.Margins.Left - PrintDocument1.DefaultPageSettings.Margins.Right
+            pageHeight = PrintDocument1.DefaultPageSettings.PaperSize.Height - PrintDocument1.DefaultPageSettings.Margins.Top - PrintDocument1.DefaultPageSettings.Margins.Bottom
         End If
 
         theWidth = outputImage.Width
         theHeight = outputImage.Height
 
         'Start scaling:
-        AspectRatio = pageHeight / theWidth
+        pageScale = pageWidth / theWidth
 
-        If AspectRatio > (pageWidth / theHeight) Then
-            AspectRatio = pageWidth / theHeight
+        If pageScale > (pageHeight / theHeight) Then
+            pageScale = pageHeight / theHeight
         End If
 
 
         myG = e.Graphics
         ' The page gets a scaled copy; outputImage stays whole for the next page or print.
-        Dim pageImage As Bitmap = resizeThisImage(outputImage, CInt(theWidth * AspectRatio) - 2, CInt(theHeight * AspectRatio) - 2)
+        Dim pageImage As Bitmap = resizeThisImage(outputImage, CInt(theWidth * pageScale) - 2, CInt(theHeight * pageScale) - 2)
         myG.DrawImage(pageImage, PrintDocument1.DefaultPageSettings.Margins.Left, PrintDocument1.DefaultPageSettings.Margins.Top)
         pageImage.Dispose()
     End Sub
