@@ -39,7 +39,6 @@ Partial Public Class FormPD_Viewer
         thisG.FillRectangle(thisBrush, New Rectangle(0, 0, 1400, 1000))
         thisG0.FillRectangle(thisBrush, New Rectangle(0, 0, 1400, 1000))
         activityG.FillRectangle(Brushes.White, New Rectangle(0, 0, 2020, 1000))
-        thisBrush.Dispose()
 
         ' Layers are drawn in this order, so lines end up above the boundary and the boundary
         ' above the background.

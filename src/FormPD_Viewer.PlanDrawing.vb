@@ -104,8 +104,6 @@ Partial Public Class FormPD_Viewer
 
         ' Assigned only after all three passes have drawn.
         Me.PB.Image = thisBitmap
-        sitePen.Dispose()
-        siteBrush.Dispose()
 
     End Sub
 
@@ -197,8 +195,6 @@ Partial Public Class FormPD_Viewer
         End While
 
         Me.PB.Image = thisBitmap
-        zonesPen.Dispose()
-        zonesBrush.Dispose()
 
     End Sub
 
@@ -383,8 +379,6 @@ Partial Public Class FormPD_Viewer
                     plannedPct = (currentDate - plannedStart).TotalDays / (plannedFinish - plannedStart).TotalDays * 100
                 End If
                 drawthisActivity(thisID, rsActs.Fields("activity_description").Value, pct, plannedPct, plannedStart, plannedFinish)
-                thisPen.Dispose()
-                thisBrush.Dispose()
             End If
 
             rsActs.MoveNext()

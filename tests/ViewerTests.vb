@@ -57,6 +57,9 @@ Public Class ViewerTests
                      Assert.Equal(Color.Lime.ToArgb(), ColourAt(25, 25).ToArgb())
                      ' progressing flashes: it is missing from the other frame
                      Assert.Equal(Color.Black.ToArgb(), ColourAt(25, 30, "thisBitmap0").ToArgb())
+                     ' the others, and the site, draw in their own colours in that frame too
+                     Assert.Equal(Color.Red.ToArgb(), ColourAt(75, 40, "thisBitmap0").ToArgb())
+                     Assert.Equal(Color.DarkGreen.ToArgb(), ColourAt(25, 1, "thisBitmap0").ToArgb())
                      Assert.Equal({"A100", "A200", "A300", "A400"}, Listed())
                      Assert.Same(Field(viewer, "activityBitmap"), viewer.PBActs.Image)
                      Assert.NotNull(viewer.PBBarsRight.Image)
